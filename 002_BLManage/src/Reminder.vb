@@ -1,0 +1,5 @@
+''' <summary>
+''' 首页提醒
+''' </summary>
+Public Module Reminder
+End Module
