@@ -9,7 +9,6 @@ Public Class Base31
 	Public Function Encode(ByVal bytea As Byte()) As String
 		'***注意***
 		'変換結果の最後に空文字列(束)をつけるので最後で半端になる場合もある
-		'半端だった場合何処で半端になったかは分かるが前後をぬけてしまう...
 
 		Dim str As String = Me.Tostringx(bytea, 2)
 
@@ -42,25 +41,23 @@ Public Class Base31
 
 	'bit数が途中までならStringでもいいかな?
 	Public Function Decode(ByVal str As String) As Byte()
-		Dim pointb As Integer = str.Length - str.IndexOf(list.Substring(23, 1))
-		If pointb < 0 Or str.IndexOf(list.Substring(23, 1)) = -1 Then
+		Dim pointb As Integer = str.Length - str.IndexOf(list.Substring(32, 1))
+		If pointb < 0 Or str.IndexOf(list.Substring(32, 1)) = -1 Then
 			pointb = 0
 		End If
 
 		Dim value As Integer
 		Dim decstr As String = ""
 		'デコードする処理
-		For i As Integer = 0 To str.Length - 1
+		For i As Integer = 0 To str.Length - 1 - pointb
 			value = Me.list.IndexOf(str.Substring(i, 1))
 			' Any character not in list, lowercase letters included, is rejected.
 			If value = -1 Then Throw New ArgumentException("指定した文字列に無効な文字が含まれています。", "str")
 			decstr &= Convert.ToString(value, 2).PadLeft(5, "0"c)
 		Next
 
-		'大抵は長さがバイトの長さに足りない為調整する
-		If pointb <> 0 Then
-			decstr = decstr.Remove(decstr.Length - pointb, pointb)
-		End If
+		'最後の束の埋め草(5 - 印の数)bitを取り除く
+		decstr = decstr.Remove(decstr.Length - (5 - pointb))
 		'bit化
 		Return Me.Fromstringx(decstr, 2)
 	End Function
