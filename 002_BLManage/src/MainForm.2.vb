@@ -316,5 +316,15 @@ Partial Public Class MainForm
         ReloadBitLocker()
     End Sub
 
+    ''' <summary>
+    ''' 画面が表示されたら、ライセンスの確認(backgroundWorker1)を始める。
+    ''' </summary>
+    Public Sub MainFormShown(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ma = New MenuStripAnimation(Me)
+        ma.Uan = True
+        ma.UseN = True
+        Me.backgroundWorker1.RunWorkerAsync()
+    End Sub
+
 
 End Class
