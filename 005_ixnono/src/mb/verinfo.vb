@@ -25,7 +25,7 @@ Namespace mb
         Public Function ShowDialog() As DialogResult
             Using f As New DialogForm("バージョン情報")
                 f.AddLabel((Application.ProductName & " " & AddionalAppName).Trim, True)
-                f.AddLabel("バージョン " & Reflection.Assembly.GetEntryAssembly().GetName().Version.ToString, False)
+                f.AddLabel("バージョン " & Application.ProductVersion, False)
                 If ShowTextBox Then
                     f.AddLabel(tbName, False)
                     Dim tb As New TextBox With {.Name = "tbInfo", .Multiline = True, .ReadOnly = True, .ScrollBars = ScrollBars.Vertical, .Height = 110, .Text = tbInfo}
