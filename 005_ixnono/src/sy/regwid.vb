@@ -337,7 +337,7 @@ Namespace sy
             Else
                 ans = Ask("check", id)
                 If Confirmed(ans, id) Is Nothing Then
-                    Refusal(ans, m_eid, m_em)
+                    LicServer.Refusal(ans, m_eid, m_em)
                     Return False
                 End If
             End If
@@ -364,54 +364,18 @@ Namespace sy
 #Region "ライセンスサーバー"
         ' サーバーに要求を送り、応答を返す。接続できなければ、そのことを応答の形で返す。
         Private Function Ask(ByVal cmd As String, ByVal id As String) As String
-            Dim server As String = Environment.GetEnvironmentVariable(ServerSetting)
-            If String.IsNullOrEmpty(server) Then Return "result=error" & vbLf & "error=noserver" & vbLf & "reason=ライセンスサーバーに接続できません(接続先が設定されていません)。"
             m_locked = True
             Try
-                Using wc As New Net.WebClient
-                    wc.Encoding = Text.Encoding.UTF8
-                    Return wc.UploadString(server, String.Join(vbLf, "cmd=" & cmd, "product=" & m_prostr, "sid=" & m_sid, "xid=" & m_xid, "id=" & id, "code=" & codex))
-                End Using
-            Catch ex As Net.WebException
-                Return "result=error" & vbLf & "error=noserver" & vbLf & "reason=ライセンスサーバーに接続できません。" & ex.Message
+                Return LicServer.Ask("cmd=" & cmd, "product=" & m_prostr, "sid=" & m_sid, "xid=" & m_xid, "id=" & id, "code=" & codex)
             Finally
                 m_locked = False
             End Try
         End Function
 
-        Private Shared Function Parse(ByVal answer As String) As Collections.Specialized.NameValueCollection
-            Dim d As New Collections.Specialized.NameValueCollection
-            For Each line As String In answer.Split(ControlChars.Lf)
-                Dim i As Integer = line.IndexOf("="c)
-                If i > 0 Then d(line.Remove(i)) = line.Substring(i + 1).TrimEnd(ControlChars.Cr)
-            Next
-            Return d
-        End Function
-
         ' id とこのコンピューターに宛てた、pubk で署名を確かめられた確認なら、その内容を返す。
         Private Function Confirmed(ByVal answer As String, ByVal id As String) As Collections.Specialized.NameValueCollection
-            If String.IsNullOrEmpty(answer) OrElse String.IsNullOrEmpty(m_pubk) Then Return Nothing
-            Dim d As Collections.Specialized.NameValueCollection = Parse(answer)
-            Dim i As Integer = answer.LastIndexOf(vbLf & "sig=")
-            If d("result") <> "ok" OrElse d("id") <> id OrElse d("code") <> codex OrElse i < 0 Then Return Nothing
-            Using rsa As New Security.Cryptography.RSACryptoServiceProvider
-                rsa.FromXmlString(m_pubk)
-                If rsa.VerifyData(Text.Encoding.UTF8.GetBytes(answer.Remove(i + 1)), "SHA256", Convert.FromBase64String(d("sig"))) Then Return d
-            End Using
-            Return Nothing
+            Return LicServer.Confirmed(answer, m_pubk, id, codex)
         End Function
-
-        ' 確認でない応答の、エラーIDと理由。
-        Private Shared Sub Refusal(ByVal answer As String, ByRef eid As String, ByRef em As String)
-            Dim d As Collections.Specialized.NameValueCollection = Parse(answer)
-            If d("result") = "ok" Then
-                eid = "badanswer"
-                em = "ライセンスサーバーの応答を確かめられませんでした。"
-            Else
-                eid = d("error")
-                em = d("reason")
-            End If
-        End Sub
 
         ' ライセンス認証をサーバーに求め、応答を返す。確認なら保存する。
         Private Function Activate() As String
@@ -438,7 +402,7 @@ Namespace sy
             Dim d As Collections.Specialized.NameValueCollection = Confirmed(answer, m_id)
             If d IsNot Nothing AndAlso d("act") = "1" Then Return "ライセンス認証されました。"
             Dim eid As String = "", em As String = ""
-            Refusal(answer, eid, em)
+            LicServer.Refusal(answer, eid, em)
             Return "ライセンス認証できませんでした。" & vbCrLf & em & "(" & eid & ")"
         End Function
 #End Region
