@@ -1,6 +1,6 @@
 ''' <summary>
 ''' ixnono.LL.gui の例: LicSys を作り、ライセンスの管理画面(guimgr)を開き、閉じたら InputForm でIDを一つ入力させる。
-''' 登録したIDは HKCU\Software\ixnonoLLgui.Example\Example に残る。ライセンスサーバーは環境変数 LICENSE_SERVER_URL で与える。
+''' ライセンスサーバーは環境変数 LICENSE_SERVER_URL で与える。確認を確かめる公開鍵を与えないので、どのIDも登録されない。
 ''' </summary>
 Module Program
 
