@@ -43,11 +43,10 @@ Public Partial Class AddorChangeKeyForm
     Sub AddorChangeKeyFormLoad(sender As Object, e As EventArgs)
         Me.Font = SystemFonts.MessageBoxFont
         Dim changing As Boolean = Not UnLockModed And m_unlock.Mode <> UnLockMode.None
+        ' ロック解除では、ボリュームにない方法をその入力欄ごと隠す。
+        Dim usable As Boolean() = {Not (UnLockModed And DisablePassword), Not (UnLockModed And DisableExmentalKey), Not (UnLockModed And DisableRecovoryPassword)}
         If UnLockModed Then
             label1.Text = "ロックを解除する方法を選んで、必要な情報を入力してください。"
-            radioButton1.Visible = Not DisablePassword
-            radioButton2.Visible = Not DisableExmentalKey
-            radioButton3.Visible = Not DisableRecovoryPassword
             label4.Text = "外部キー(.bek)のあるフォルダ:"
         ElseIf changing Then
             label1.Text = "ロック解除方法を変更します。"
@@ -61,18 +60,29 @@ Public Partial Class AddorChangeKeyForm
             textBox5.Text = m_unlock.flname
             textBox5.ReadOnly = True
         Else
+            label1.Text = "追加する方法を選んでください。回復パスワードは、空欄なら作られます。"
             label4.Text = "外部キーの保存先フォルダ(空欄なら保存しない):"
             label5.Text = "フレンドリ名(省略可):"
         End If
+        radioButton1.Visible = usable(0)
+        label2.Visible = usable(0)
+        textBox1.Visible = usable(0)
+        radioButton2.Visible = usable(1)
+        label4.Visible = usable(1)
+        textBox3.Visible = usable(1)
+        button3.Visible = usable(1)
+        radioButton3.Visible = usable(2)
+        textBox4.Visible = usable(2)
         label3.Visible = Not UnLockModed
         textBox2.Visible = Not UnLockModed
         checkBox1.Visible = changing
         label5.Visible = Not UnLockModed
         textBox5.Visible = Not UnLockModed
         ' 選べる最初の方法を選んでおく。
-        For Each rb As RadioButton In {radioButton1, radioButton2, radioButton3}
-            If rb.Visible And rb.Enabled Then
-                rb.Checked = True
+        Dim radios As RadioButton() = {radioButton1, radioButton2, radioButton3}
+        For i As Integer = 0 To 2
+            If usable(i) And radios(i).Enabled Then
+                radios(i).Checked = True
                 Exit For
             End If
         Next
@@ -120,7 +130,7 @@ Public Partial Class AddorChangeKeyForm
         End If
         m_unlock = New UnlockMesode(m, s)
         m_unlock.flname = textBox5.Text
-        m_unlock.flg = checkBox1.Visible And checkBox1.Checked
+        m_unlock.flg = checkBox1.Checked
         Me.DialogResult = DialogResult.OK
     End Sub
 

@@ -4,6 +4,7 @@
 ''' 環境変数 FVENOTIFY_LOG がファイルを指すときは、同じ行をそのファイルにも追記する(起動されたことをテストが確かめるため)。
 ''' Mono の Process.Start はカレントディレクトリのこの exe を起動する(PATH 上の管理 exe は見つけても開けない)。また引数の \ を
 ''' エスケープとして扱うので、\\?\Volume{guid} は \?Volume{guid} として届く。
+''' ファイルバージョンは Windows 10 (ビルド 19041) のもの。BLManage はこれを読んで XTS-AES を選べるか決める。
 ''' </summary>
 Module Program
     Sub Main(ByVal args As String())
