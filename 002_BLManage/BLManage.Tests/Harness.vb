@@ -34,6 +34,7 @@ Public MustInherit Class ProgramTest
         If Main IsNot Nothing Then Main.Dispose()
         server.Dispose()
         IO.Directory.Delete(Dir, True)
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\jalnorio", False)
     End Sub
 
     ''' <summary>ボリュームの保存ファイルを書く(書式は stubs/WmiStandIn/EncryptableVolume.vb の冒頭)。</summary>
