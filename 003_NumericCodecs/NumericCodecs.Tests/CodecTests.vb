@@ -22,7 +22,7 @@ Public Class CodecTests
             Assert.Equal(n, Base36Codec.ParseInt32(Base36Codec.ToStr(n)))
         Next
         Assert.Equal("11", Base36Codec.ToStr(33))
-        For Each n As Long In {0L, 1024L, 123456789012L}
+        For Each n As Long In {0L, 1024L, 123456789012L, 9007199254740993L, Long.MaxValue}
             Assert.Equal(n, Base36Codec.ParseInt64(Base36Codec.ToStr64(n)))
         Next
     End Sub
@@ -34,7 +34,7 @@ Public Class CodecTests
         For Each n As Integer In {0, 35, 36, 1295, 987654}
             Assert.Equal(n, codec.ParseInt32(codec.ToStr(n)))
         Next
-        For Each n As Long In {0L, 36L, 98765432109L}
+        For Each n As Long In {0L, 36L, 98765432109L, 9007199254740993L, Long.MaxValue}
             Assert.Equal(n, codec.ParseInt64(codec.ToStr64(n)))
         Next
     End Sub

@@ -159,7 +159,7 @@ Public Class Base36Codec
 		For i As Integer = 0 To str.Length - 1
 			val = list.IndexOf(str(i))
 			If val = -1 Then Throw New FormatException("文字'" & str(i) & "'はこの変換処理に対して無効です。")
-			int64 += val * (list.Length ^ (str.Length - i - 1))
+			int64 += val * CLng(list.Length ^ (str.Length - i - 1))
 		Next
 		Return int64
 	End Function
@@ -267,7 +267,7 @@ Public Class CustomBase36Codec
 		For i As Integer = 0 To str.Length - 1
 			val = list.IndexOf(str(i))
 			If val = -1 Then Throw New FormatException("文字'" & str(i) & "'はこの変換処理に対して無効です。")
-			int64 += val * (list.Length ^ (str.Length - i - 1))
+			int64 += val * CLng(list.Length ^ (str.Length - i - 1))
 		Next
 		Return int64
 	End Function
