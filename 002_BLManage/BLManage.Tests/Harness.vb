@@ -20,11 +20,7 @@ Public MustInherit Class ProgramTest
         Environment.SetEnvironmentVariable("FVENOTIFY_LOG", IO.Path.Combine(Dir, "fvenotify.log"))
         ' Process.Start("fvenotify.exe") は、ビルドで横に置かれた代役をカレントディレクトリから見つける。
         Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
-        l.Stop()
-        server = New LicenseServer.Server(port)
+        server = LicenseServer.Server.OnFreePort()
         Environment.SetEnvironmentVariable(ixnono.sy.regwid.ServerSetting, server.Url)
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\jalnorio", False)
         Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())

@@ -14,11 +14,7 @@ Public Class LicGuiTests
     Private ReadOnly ls As New LicSys(Corp, "Example", "")
 
     Public Sub New()
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
-        l.Stop()
-        server = New LicenseServer.Server(port)
+        server = LicenseServer.Server.OnFreePort()
         Environment.SetEnvironmentVariable(ixnono.sy.regwid.ServerSetting, server.Url)
     End Sub
 

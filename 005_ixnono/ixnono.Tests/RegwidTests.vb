@@ -11,11 +11,7 @@ Public Class RegwidTests
     Private ReadOnly server As LicenseServer.Server
 
     Public Sub New()
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
-        l.Stop()
-        server = New LicenseServer.Server(port)
+        server = LicenseServer.Server.OnFreePort()
         Environment.SetEnvironmentVariable(sy.regwid.ServerSetting, server.Url)
     End Sub
 

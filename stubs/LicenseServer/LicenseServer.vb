@@ -23,6 +23,15 @@ Public Class Server
         listener.BeginGetContext(AddressOf Received, Nothing)
     End Sub
 
+    ''' <summary>127.0.0.1 の空いているポートで要求を受け始める(テストが使う)。</summary>
+    Public Shared Function OnFreePort() As Server
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+        Return New Server(port)
+    End Function
+
     Private Sub Received(ByVal ar As IAsyncResult)
         Dim c As HttpListenerContext
         Try
