@@ -3,9 +3,12 @@ Public Class CodecTests
     <Fact>
     Public Sub Base31DecodeInvertsEncode()
         Dim b31 As New Base31
-        For Each bytes As Byte() In {New Byte() {255}, New Byte() {21}, New Byte() {0}, New Byte() {1, 2, 200}}
-            Assert.Equal(Base31.Fromstringx(Base31.Tostringx(bytes, 2), 2), b31.Decode(b31.Encode(bytes)))
+        For Each bytes As Byte() In {New Byte() {255}, New Byte() {21}, New Byte() {0}, New Byte() {1, 2, 200}, New Byte() {0, 1}, New Byte() {255, 3}}
+            Assert.Equal(bytes, b31.Decode(b31.Encode(bytes)))
+            Assert.Equal(bytes, Base31.Fromstringx(Base31.Tostringx(bytes)))
         Next
+        ' Ten bits make exactly two characters, with no padding group and no marker.
+        Assert.Equal("GG", b31.Encode(New Byte() {255, 3}))
         For b As Integer = 0 To 255
             Assert.Equal(New Byte() {CByte(b)}, b31.Decode(b31.Encode(New Byte() {CByte(b)})))
         Next

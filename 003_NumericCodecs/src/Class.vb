@@ -15,8 +15,9 @@ Public Class Base31
 		'大抵は割り切れない
 		Dim amari As Integer = str.Length Mod 5
 		' Pads so that every 5-character Substring below is complete. One byte 0xFF is
-		' "11111111", amari 3, padded to "1111111100", which makes two groups.
-		str = str.PadRight(str.Length + (5 - amari), "0"c)
+		' "11111111", amari 3, padded to "1111111100", which makes two groups. A length that
+		' is already a multiple of five gets no padding.
+		str = str.PadRight(str.Length + (5 - amari) Mod 5, "0"c)
 
 		Dim str1 As String
 		Dim int As Integer
@@ -56,8 +57,8 @@ Public Class Base31
 			decstr &= Convert.ToString(value, 2).PadLeft(5, "0"c)
 		Next
 
-		'最後の束の埋め草(5 - 印の数)bitを取り除く
-		decstr = decstr.Remove(decstr.Length - (5 - pointb))
+		'最後の束の埋め草(5 - 印の数)bitを取り除く(印がなければ埋め草もない)
+		decstr = decstr.Substring(0, decstr.Length - (5 - pointb) Mod 5)
 		'bit化
 		Return Me.Fromstringx(decstr, 2)
 	End Function
@@ -103,9 +104,10 @@ Public Class Base31
 				nuls = i + bitch - st.Length
 			End If
 
-			' The last chunk is shorter when the length is not a multiple of the width. Base 2
-			' with 10 characters gives a final chunk of 2.
-			str = st.Substring(i, bitch - nuls)
+			' Chunks are taken from the right end, because Tostringx puts the first array element
+			' rightmost and strips the leading zeros. The last chunk, the leftmost, is shorter
+			' when the length is not a multiple of the width: base 2 with 10 characters gives 2.
+			str = st.Substring(st.Length - i - bitch + nuls, bitch - nuls)
 			bytes(j) = Convert.ToByte(str, base)
 			j += 1
 		Next
