@@ -44,7 +44,10 @@ Public Class BLKeyFormTests
               watchdog As New Timer With {.Interval = 15000}
             AddHandler watchdog.Tick, Sub()
                                           watchdog.Interval = 300
-                                          Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)?.Close()
+                                          Dim left As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
+                                          If left Is Nothing Then Return
+                                          If failure Is Nothing Then failure = New Exception("答えのないダイアログが残りました。")
+                                          left.Close()
                                       End Sub
             watchdog.Start()
             Main.Button2Click(Nothing, Nothing)
@@ -172,6 +175,16 @@ Public Class BLKeyFormTests
         Assert.NotEqual("{D0000000-0000-0000-0000-000000000002}", key.@ID)
         Assert.NotEqual(New String("B"c, 64), key.@Secret)
         Assert.True(IO.File.Exists(IO.Path.Combine(Dir, key.@ID.Trim("{"c, "}"c) & ".bek")))
+        ' ボリュームが消えて WMI が例外を投げたときは、エラーだけを示し、保存したとは言わない。
+        Dim kept As XDocument = Store()
+        texts = Keys("D:", Row("EXK", "変更"), Sub(f)
+                                                    WriteStore("<Volumes/>")
+                                                    Method("radioButton2", "textBox3", Dir, "checkBox1", "True")(f)
+                                                End Sub, Sub(f)
+                                                             kept.Save(Environment.GetEnvironmentVariable("BLMANAGE_WMI_STORE"))
+                                                             Click("OK")(f)
+                                                         End Sub)
+        Assert.Contains("エラーが発生しました。", texts(2))
     End Sub
 
     <Fact>

@@ -26,7 +26,7 @@ Partial Public Class BLKeyForm
                 Try
                     ' Each WMI call binds a new object to the same volume by its DeviceID, so
                     ' m_volID must be set before any button is used.
-                    Dim manObj As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.m_volID & "'", Nothing)
+                    Dim manObj As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.m_volID.Replace("\", "\\") & "'", Nothing)
                     Dim inParams As ManagementBaseObject = manObj.GetMethodParameters("ProtectKeyWithPassphrase")
                     inParams("Passphrase") = m.str
                     ' FriendlyName is set only when one was entered, so an empty name leaves the
@@ -77,7 +77,7 @@ Partial Public Class BLKeyForm
 
             Case UnLockMode.ExmentalKey
                 Try
-                    Dim manObj As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.m_volID & "'", Nothing)
+                    Dim manObj As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.m_volID.Replace("\", "\\") & "'", Nothing)
                     Dim inParams As ManagementBaseObject = manObj.GetMethodParameters("ProtectKeyWithExternalKey")
                     If (m.flname <> "") Then inParams("FriendlyName") = m.flname
                     Dim outParams As ManagementBaseObject = manObj.InvokeMethod("ProtectKeyWithExternalKey", inParams, Nothing)
@@ -86,8 +86,8 @@ Partial Public Class BLKeyForm
                             ' For external keys m.str holds the save path. When it is empty the
                             ' protector is created but no key file is written.
                             If (m.str <> "") Then
-                                ' SaveExKey returns &H19 after it has already shown its own busy
-                                ' message, so that case adds nothing here.
+                                ' SaveExKey returns &H19 after it has already shown its own error
+                                ' or busy message, so that case adds nothing here.
                                 Dim l As UInteger = Me.SaveExKey(m.str, CStr(outParams("VolumeKeyProtectorID")))
                                 Select Case l
                                     Case &H19UI
@@ -118,7 +118,7 @@ Partial Public Class BLKeyForm
 
             Case UnLockMode.RecovoryPW
                 Try
-                    Dim manObj As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.m_volID & "'", Nothing)
+                    Dim manObj As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.m_volID.Replace("\", "\\") & "'", Nothing)
                     Dim inParams As ManagementBaseObject = manObj.GetMethodParameters("ProtectKeyWithNumericalPassword")
                     ' With no NumericalPassword the parameter stays unset, and the password is
                     ' read back below so it can be shown.
@@ -168,12 +168,12 @@ Partial Public Class BLKeyForm
         Me.ReloadKeys()
     End Sub
     ''' <summary>
-    ''' Return convention for callers: 0 means saved, &amp;H19 means a busy message was already
-    ''' shown and nothing more is needed, and any other value is a WMI code for showSaveKeyError.
+    ''' Return convention for callers: 0 means saved, &amp;H19 means a WMI error or busy message was
+    ''' already shown and nothing more is needed, and any other value is a WMI code for showSaveKeyError.
     ''' </summary>
     Public Function SaveExKey(ByVal path As String, ByVal VolumeKeyProtectorID As String) As UInteger
         Try
-            Dim manObj As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.m_volID & "'", Nothing)
+            Dim manObj As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.m_volID.Replace("\", "\\") & "'", Nothing)
             Dim inParams As ManagementBaseObject = manObj.GetMethodParameters("SaveExternalKeyToFile")
             inParams("VolumeKeyProtectorID") = VolumeKeyProtectorID
             inParams("Path") = path
@@ -181,7 +181,7 @@ Partial Public Class BLKeyForm
             Return CUInt(outParams("ReturnValue"))
         Catch e1 As ManagementException
             msgboxex("エラーが発生しました。", "An error occurred while trying to execute the WMI method: " + e1.Message, "", MessageBoxIcon.Hand)
-            Return 0UI
+            Return &H19UI
         Catch e2 As COMException
             If e2.ErrorCode <> &H80310059 Then
                 Throw e2
@@ -274,7 +274,7 @@ Partial Public Class BLKeyForm
     End Sub
     Public Sub changePW(ByVal pw As String, ByVal pid As String)
         Try
-            Dim manObj As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.m_volID & "'", Nothing)
+            Dim manObj As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.m_volID.Replace("\", "\\") & "'", Nothing)
             Dim inParams As ManagementBaseObject = manObj.GetMethodParameters("ChangePassphrase")
             inParams("VolumeKeyProtectorID") = pid
             inParams("NewPassphrase") = pw

@@ -113,10 +113,10 @@ Dim crt As Boolean
     ''' <param name="ProtectorID">削除する方式のID</param>
     ''' <returns>エラーがある場合は0以外の値を返します。</returns>
     Public Function RemoveProtecter(ProtectorID As String) As UInt32
-        ' m_volID is placed between single quotes in the WMI object path. It must be the exact
-        ' DeviceID, and a quote inside it would break the path. A fresh object is bound on each
-        ' call; m_qoj is not used for the method call.
-        Dim oc As ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & m_volID & "'", Nothing)
+        ' m_volID is placed between single quotes in the WMI object path, each backslash doubled
+        ' as the path syntax requires; a quote inside it would break the path. A fresh object is
+        ' bound on each call; m_qoj is not used for the method call.
+        Dim oc As ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & m_volID.Replace("\", "\\") & "'", Nothing)
         'Win32_EncryptableVolume.DeleteKeyProtector メソッド
         'http://msdn.microsoft.com/en-us/library/windows/desktop/dd732641(v=vs.85).aspx
         Dim inParams As ManagementBaseObject = oc.GetMethodParameters("DeleteKeyProtector")
@@ -333,7 +333,7 @@ Dim crt As Boolean
         '自動ロック解除を有効
         If sharedclass.msgboxex("自動ロック解除を有効にしますか?", "選択されている外部キーを用いて、自動ロック解除を有効にします。以後、OSを起動すると自動でロックが解除されます。", "", MessageBoxIcon.None, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.No Then Return
         Try
-            Dim oc As ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & m_volID & "'", Nothing)
+            Dim oc As ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & m_volID.Replace("\", "\\") & "'", Nothing)
             'オブジェクトのin/outパラメタ取得
             'In parameters for the method
             Dim inParams As ManagementBaseObject = oc.GetMethodParameters("EnableAutoUnlock")
@@ -398,7 +398,7 @@ Dim crt As Boolean
 
 
         Try
-            Dim oc As ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & m_volID & "'", Nothing)
+            Dim oc As ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & m_volID.Replace("\", "\\") & "'", Nothing)
             ' DisableAutoUnlock takes no input parameters, so Nothing is passed.
             Dim outret As ManagementBaseObject = oc.InvokeMethod("DisableAutoUnlock", Nothing, Nothing)
             Select Case CUInt(outret("ReturnValue"))

@@ -35,7 +35,7 @@ Partial Public Class BLKeyForm
 				Try
 					' The volume is bound by DeviceID, with m_volID placed inside single quotes in
 					' the WMI object path.
-					Dim mo As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", String.Format("Win32_EncryptableVolume.DeviceID='{0}'", m_volID), Nothing)
+					Dim mo As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", String.Format("Win32_EncryptableVolume.DeviceID='{0}'", m_volID.Replace("\", "\\")), Nothing)
 					Dim mmp As ManagementBaseObject = mo.GetMethodParameters("ProtectKeyWithCertificateFile")
 					mmp("PathWithFileName") = openFileDialog1.FileName
 
@@ -99,7 +99,7 @@ Partial Public Class BLKeyForm
 			End If
 
 			Try
-				Dim mo As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", String.Format("Win32_EncryptableVolume.DeviceID='{0}'", m_volID), Nothing)
+				Dim mo As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", String.Format("Win32_EncryptableVolume.DeviceID='{0}'", m_volID.Replace("\", "\\")), Nothing)
 				Dim mmp As ManagementBaseObject = mo.GetMethodParameters("GetKeyPackage")
 				' The selected row's text is used as the protector ID passed to GetKeyPackage.
 				mmp("VolumeKeyProtectorID") = listViewEx1.SelectedItems(0).Text '複数選択不可なのでいきなり0
@@ -174,7 +174,7 @@ Partial Public Class BLKeyForm
 			End If
 
 			Try
-				Dim mo As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", String.Format("Win32_EncryptableVolume.DeviceID='{0}'", m_volID), Nothing)
+				Dim mo As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", String.Format("Win32_EncryptableVolume.DeviceID='{0}'", m_volID.Replace("\", "\\")), Nothing)
 				Dim mmp As ManagementBaseObject = mo.GetMethodParameters("BackupRecoveryInformationToActiveDirectory")
 				mmp("VolumeKeyProtectorID") = listViewEx1.SelectedItems(0).Text '複数選択不可なのでいきなり0
 				Dim omp As ManagementBaseObject = mo.InvokeMethod("BackupRecoveryInformationToActiveDirectory", mmp, Nothing)

@@ -52,7 +52,7 @@ Partial Public Class BLKeyForm
             Try
                 Dim _wmiObject As ManagementObject = _
                     New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", _
-                                         "Win32_EncryptableVolume.DeviceID='" & m_volID & "'", Nothing)
+                                         "Win32_EncryptableVolume.DeviceID='" & m_volID.Replace("\", "\\") & "'", Nothing)
 
                 Dim methodGetkeyprotectortypeParam As ManagementBaseObject = _
                     _wmiObject.GetMethodParameters("GetKeyProtectorType")
@@ -182,6 +182,7 @@ Partial Public Class BLKeyForm
             Catch ex As FileNotFoundException
                 msgboxex("ドライブが存在しなくなりました", "指定されたドライブは、取り外されたなどの理由で、利用できなくなりました。", "", MessageBoxIcon.Error)
                 Me.Close()
+                Exit Sub
             End Try
         End If
         'TPM追加なら
@@ -192,7 +193,7 @@ Partial Public Class BLKeyForm
             Try
                 Dim _wmiObject As ManagementObject = _
                     New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", _
-                                         "Win32_EncryptableVolume.DeviceID='" & m_volID & "'", Nothing)
+                                         "Win32_EncryptableVolume.DeviceID='" & m_volID.Replace("\", "\\") & "'", Nothing)
 
                 Dim methodGetkeyprotectortypeParam As ManagementBaseObject = _
                     _wmiObject.GetMethodParameters("GetKeyProtectorPlatformValidationProfile")
@@ -212,6 +213,7 @@ Partial Public Class BLKeyForm
             Catch ex As FileNotFoundException
                 msgboxex("ドライブが存在しなくなりました", "指定されたドライブは、取り外されたなどの理由で、利用できなくなりました。", "", MessageBoxIcon.Error)
                 Me.Close()
+                Exit Sub
             End Try
         End If
         ' A new TPMKeyForm is made for every call, so no choice from an earlier run carries
@@ -472,7 +474,7 @@ Partial Public Class BLKeyForm
 
                     Dim _wmiObject As ManagementObject = _
                         New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", _
-                                             "Win32_EncryptableVolume.DeviceID='" & m_volID & "'", Nothing)
+                                             "Win32_EncryptableVolume.DeviceID='" & m_volID.Replace("\", "\\") & "'", Nothing)
 
                     Dim methodProtectkeywithtpmandpinandstartupkeyParam As ManagementBaseObject = _
                         _wmiObject.GetMethodParameters("ProtectKeyWithTPMAndPINAndStartupKey")
@@ -557,7 +559,7 @@ Partial Public Class BLKeyForm
 
                     Dim _wmiObject As ManagementObject = _
                         New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", _
-                                             "Win32_EncryptableVolume.DeviceID='" & m_volID & "'", Nothing)
+                                             "Win32_EncryptableVolume.DeviceID='" & m_volID.Replace("\", "\\") & "'", Nothing)
 
                     Dim methodProtectkeywithtpmandpinParam As ManagementBaseObject = _
                         _wmiObject.GetMethodParameters("ProtectKeyWithTPMAndPIN")
@@ -612,7 +614,7 @@ Partial Public Class BLKeyForm
 
                     Dim _wmiObject As ManagementObject = _
                         New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", _
-                                             "Win32_EncryptableVolume.DeviceID='" & m_volID & "'", Nothing)
+                                             "Win32_EncryptableVolume.DeviceID='" & m_volID.Replace("\", "\\") & "'", Nothing)
 
                     Dim methodProtectkeywithtpmandstartupkeyParam As ManagementBaseObject = _
                         _wmiObject.GetMethodParameters("ProtectKeyWithTPMAndStartupKey")
@@ -680,7 +682,7 @@ Partial Public Class BLKeyForm
 
                     Dim _wmiObject As ManagementObject = _
                         New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", _
-                                             "Win32_EncryptableVolume.DeviceID='" & m_volID & "'", Nothing)
+                                             "Win32_EncryptableVolume.DeviceID='" & m_volID.Replace("\", "\\") & "'", Nothing)
 
                     Dim methodProtectkeywithtpmParam As ManagementBaseObject = _
                         _wmiObject.GetMethodParameters("ProtectKeyWithTPM")

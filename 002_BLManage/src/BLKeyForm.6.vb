@@ -10,7 +10,7 @@ Partial Public Class BLKeyForm
     Inherits System.Windows.Forms.Form
 
 
-    Private bakUseTPM, bakUseTPMPIN, bakUseTPMKey, bakUseTPMKeyPIN As Integer
+    Private bakUseTPM, bakUseTPMPIN, bakUseTPMKey, bakUseTPMKeyPIN As Object
     Private tempChanged As Boolean
 
 
@@ -21,7 +21,7 @@ Partial Public Class BLKeyForm
     ''' </summary>
     Public Function changeExKey(oldid As String, ByRef newid As String) As UInteger
         Try
-            Dim m As New Management.ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" + m_volID + "'", Nothing)
+            Dim m As New Management.ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" + m_volID.Replace("\", "\\") + "'", Nothing)
             Dim inParams As Management.ManagementBaseObject = m.GetMethodParameters("ChangeExternalKey")
             inParams("VolumeKeyProtectorID") = oldid
 
@@ -108,7 +108,7 @@ Partial Public Class BLKeyForm
 
     ''' <summary>
     ''' Returns 0 without calling WMI when mf.rwdone is false or the licence check fails. After a
-    ''' busy volume it returns 25.
+    ''' WMI error or a busy volume, whose message it has shown, it returns 25.
     ''' </summary>
     Public Function ChangePin(Protecter As String, pin As String) As UInteger
 
@@ -123,7 +123,7 @@ Partial Public Class BLKeyForm
 
         Try
 
-            Dim m As New Management.ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" + m_volID + "'", Nothing)
+            Dim m As New Management.ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" + m_volID.Replace("\", "\\") + "'", Nothing)
             Dim inParams As Management.ManagementBaseObject = m.GetMethodParameters("ChangePIN")
             inParams("VolumeKeyProtectorID") = Protecter
             inParams("NewPIN") = pin
@@ -133,7 +133,7 @@ Partial Public Class BLKeyForm
 
         Catch excep As System.Management.ManagementException
             ixnono.mb.sharedclass.msgboxex("エラーが発生しました。", "An error occurred while trying to execute the WMI method: " + excep.Message, , MessageBoxIcon.Error)
-            Return 0
+            Return 25
 
         Catch c2e As COMException
             If c2e.ErrorCode = CType(&H80310059, Int32) Then
@@ -205,11 +205,12 @@ Partial Public Class BLKeyForm
             Return
         End If
 
-        ' CInt of a missing value gives 0, so an absent setting is backed up as 0.
-        bakUseTPM = CInt(key.GetValue("UseTPM"))
-        bakUseTPMPIN = CInt(key.GetValue("UseTPMPIN"))
-        bakUseTPMKey = CInt(key.GetValue("UseTPMKey"))
-        bakUseTPMKeyPIN = CInt(key.GetValue("UseTPMKeyPIN"))
+        ' An absent setting is backed up as Nothing, so the restore deletes it again. A value that
+        ' is not a number throws here, before anything is changed.
+        bakUseTPM = If(key.GetValue("UseTPM") Is Nothing, Nothing, CObj(CInt(key.GetValue("UseTPM"))))
+        bakUseTPMPIN = If(key.GetValue("UseTPMPIN") Is Nothing, Nothing, CObj(CInt(key.GetValue("UseTPMPIN"))))
+        bakUseTPMKey = If(key.GetValue("UseTPMKey") Is Nothing, Nothing, CObj(CInt(key.GetValue("UseTPMKey"))))
+        bakUseTPMKeyPIN = If(key.GetValue("UseTPMKeyPIN") Is Nothing, Nothing, CObj(CInt(key.GetValue("UseTPMKeyPIN"))))
 
         ' Set before the writes, so a later restore still runs if one of the writes throws.
         Me.tempChanged = True
@@ -224,8 +225,9 @@ Partial Public Class BLKeyForm
     End Sub
 
     ''' <summary>
-    ''' Writes the backed-up values back as DWords. It runs only after tempAllowRemove changed them,
-    ''' and clearing tempChanged makes a repeated call do nothing.
+    ''' Writes the backed-up values back as DWords and deletes those that were absent. It runs
+    ''' only after tempAllowRemove changed them, and clearing tempChanged makes a repeated call do
+    ''' nothing.
     ''' </summary>
     Private Sub tempbackAllowRemove()
         If Not Me.tempChanged Then
@@ -237,10 +239,10 @@ Partial Public Class BLKeyForm
             Return
         End If
 
-        key.SetValue("UseTPM", Me.bakUseTPM, Microsoft.Win32.RegistryValueKind.DWord)
-        key.SetValue("UseTPMPIN", Me.bakUseTPMPIN, Microsoft.Win32.RegistryValueKind.DWord)
-        key.SetValue("UseTPMKey", Me.bakUseTPMKey, Microsoft.Win32.RegistryValueKind.DWord)
-        key.SetValue("UseTPMKeyPIN", Me.bakUseTPMKeyPIN, Microsoft.Win32.RegistryValueKind.DWord)
+        If Me.bakUseTPM Is Nothing Then key.DeleteValue("UseTPM", False) Else key.SetValue("UseTPM", Me.bakUseTPM, Microsoft.Win32.RegistryValueKind.DWord)
+        If Me.bakUseTPMPIN Is Nothing Then key.DeleteValue("UseTPMPIN", False) Else key.SetValue("UseTPMPIN", Me.bakUseTPMPIN, Microsoft.Win32.RegistryValueKind.DWord)
+        If Me.bakUseTPMKey Is Nothing Then key.DeleteValue("UseTPMKey", False) Else key.SetValue("UseTPMKey", Me.bakUseTPMKey, Microsoft.Win32.RegistryValueKind.DWord)
+        If Me.bakUseTPMKeyPIN Is Nothing Then key.DeleteValue("UseTPMKeyPIN", False) Else key.SetValue("UseTPMKeyPIN", Me.bakUseTPMKeyPIN, Microsoft.Win32.RegistryValueKind.DWord)
 
         key.Close()
 

@@ -51,7 +51,7 @@ Partial Public Class BLKeyForm
         exkflg = False
         TPMProtector = ""
         Try
-            Dim oc As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & m_volID & "'", Nothing)
+            Dim oc As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & m_volID.Replace("\", "\\") & "'", Nothing)
             m_qoj = oc
             [type] = If(CInt(oc("VolumeType")) = 0, "OS", "")
             ' 証明書(公開キー)で保護できるのはデータボリュームだけ。

@@ -143,8 +143,9 @@ Partial Public Class MainForm
                 ' directly.
                 If Environment.OSVersion.Version.Major < 6 Or (Environment.OSVersion.Version.Major = 6 And Environment.OSVersion.Version.Minor <= 1) Then
                     If Environment.OSVersion.Version.Major = 6 And Environment.OSVersion.Version.Minor = 1 Then
-                        ' The DeviceID is placed inside single quotes in the object path.
-                        Dim omo1 As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & CStr(oj.Item("DeviceID")) & "'", Nothing)
+                        ' The DeviceID is placed inside single quotes in the object path, with its
+                        ' backslashes escaped as the path syntax requires.
+                        Dim omo1 As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & CStr(oj.Item("DeviceID")).Replace("\", "\\") & "'", Nothing)
                         Dim MIn As ManagementBaseObject
                         Dim MOut As ManagementBaseObject
                         MIn = omo1.GetMethodParameters("GetConversionStatus")
@@ -175,7 +176,7 @@ Partial Public Class MainForm
                             ElseIf ProtectionStatus = UInteger.MaxValue Then
                                 li1.SubItems.Add("ロック中")
                             Else
-                                li1.SubItems.Add(CStr(oj.Item("ConversionStatus")))
+                                li1.SubItems.Add(CStr(MOut.Item("ConversionStatus")))
                             End If
                         ElseIf CUInt(MOut.Item("ReturnValue")) = 2150694912UL Then
                             li1.SubItems.Add("ロック中")

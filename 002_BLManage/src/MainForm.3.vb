@@ -40,7 +40,7 @@ Partial Public Class MainForm
 			Try
 				' The selected item's text is used directly as the Win32_EncryptableVolume
 				' DeviceID, so it must be the volume ID string itself.
-				Dim manageObject As Management.ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.listViewEx1.SelectedItems(0).Text & "'", Nothing)
+				Dim manageObject As Management.ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.listViewEx1.SelectedItems(0).Text.Replace("\", "\\") & "'", Nothing)
 
 				Dim inParams As ManagementBaseObject
 				inParams = manageObject.GetMethodParameters("IsKeyProtectorAvailable")
@@ -204,7 +204,7 @@ Partial Public Class MainForm
 							End If
 							If skname.ToLower = "EncryptionMethod".ToLower Then
 								Dim encryption1 As Integer = CInt(FVERK.GetValue(skname))
-								If updowngrade = -1 Then
+								If updowngrade = 0 Then
 									If encryption1 = 4 Or encryption1 = 2 Then
 										updowngrade = 1
 									End If
@@ -215,6 +215,7 @@ Partial Public Class MainForm
 						End Try
 						
 					Next
+					FVERK.Close()
 					End If
 					' When Shift options are allowed, this dialog appears even if policy fixed the
 					' method, and the choice here replaces the policy value.
@@ -361,7 +362,7 @@ Partial Public Class MainForm
 			
 			Try
 			'https://msdn.microsoft.com/en-us/library/aa376434%28v=vs.85%29.aspx
-				Dim manageObject As Management.ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.listViewEx1.SelectedItems(0).Text & "'", Nothing)
+				Dim manageObject As Management.ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.listViewEx1.SelectedItems(0).Text.Replace("\", "\\") & "'", Nothing)
 
 				Dim inParams As ManagementBaseObject
 				' Encryptstate names both the method and its parameter set, so the two always
@@ -416,7 +417,7 @@ Partial Public Class MainForm
 	''' </summary>
 	Function DisableBitLocker() As Boolean
 		Try
-			Dim manageObject As Management.ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.listViewEx1.SelectedItems(0).Text & "'", Nothing)
+			Dim manageObject As Management.ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.listViewEx1.SelectedItems(0).Text.Replace("\", "\\") & "'", Nothing)
 			Dim outParams As ManagementBaseObject
 			outParams = manageObject.InvokeMethod("DisableKeyProtectors", Nothing, Nothing)
 			If CUInt(outParams("ReturnValue")) = 0 Then
@@ -449,7 +450,7 @@ Partial Public Class MainForm
 	Function EnableBitLocker() As Boolean
 	'https://msdn.microsoft.com/en-us/library/ee728190%28v=vs.85%29.aspx
 		Try
-			Dim manageObject As Management.ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.listViewEx1.SelectedItems(0).Text & "'", Nothing)
+			Dim manageObject As Management.ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.listViewEx1.SelectedItems(0).Text.Replace("\", "\\") & "'", Nothing)
 			Dim outParams As ManagementBaseObject
 			outParams = manageObject.InvokeMethod("EnableKeyProtectors", Nothing, Nothing)
 			If CUInt(outParams("ReturnValue")) = 0 Then
@@ -490,7 +491,7 @@ Partial Public Class MainForm
 				Return
 			End If
 			Try
-				Dim manageObject As Management.ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.listViewEx1.SelectedItems(0).Text & "'", Nothing)
+				Dim manageObject As Management.ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.listViewEx1.SelectedItems(0).Text.Replace("\", "\\") & "'", Nothing)
 				Dim outParams As ManagementBaseObject
 				outParams = manageObject.InvokeMethod("Decrypt", Nothing, Nothing)
 				If CUInt(outParams("ReturnValue")) = 0 Then

@@ -23,7 +23,7 @@ Partial Public Class MainForm
 			mb.sharedclass.msgboxex("お使いのPCのグループポリシーは復号化を禁止しています。", "このドライブの復号化(BitLockerの無効化)を行うには、グループポリシーの変更が必要です。", "", MessageBoxIcon.Error)
 		ElseIf errcode = &H80310078UI Then
 			mb.sharedclass.msgboxex("お使いのPCのグループポリシーは暗号化を禁止しています。", "このドライブの暗号化を行うには、グループポリシーの変更が必要です。", "", MessageBoxIcon.Error)
-		ElseIf errcode = &H80310078UI Then
+		ElseIf errcode = &H80310077UI Then
 			mb.sharedclass.msgboxex("お使いのPCのグループポリシーはBitLockerの使用を禁止しています。", "リムーバブルドライブでBitLockerを使用するには、グループポリシーの変更が必要です。", "", MessageBoxIcon.Error)
 		ElseIf errcode = &H80310073UI Then
 			mb.sharedclass.msgboxex("ロック解除方法に証明書が必要です。", "このPCのグループポリシーでは、この種類のドライブの暗号化を行う際、ロック解除方法に証明書が必須に設定されています。", "", MessageBoxIcon.Error)
@@ -86,7 +86,7 @@ Partial Public Class MainForm
 			WUI.UnLockModed = True
 			Dim canpublick As Boolean = False
 			Try
-				Dim obj_EncryptableVolume As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.listViewEx1.SelectedItems(0).Text & "'", Nothing)
+				Dim obj_EncryptableVolume As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & Me.listViewEx1.SelectedItems(0).Text.Replace("\", "\\") & "'", Nothing)
 				' Each protector type is queried in turn, and each result is read only when
 				' ReturnValue is 0. The query for type 0 decides whether the volume has any unlock
 				' method at all.
@@ -239,7 +239,7 @@ Partial Public Class MainForm
 				Exit Sub
 			End If
 			Try
-				Dim obj_EncryptableVolume As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & vol & "'", Nothing)
+				Dim obj_EncryptableVolume As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & vol.Replace("\", "\\") & "'", Nothing)
 				Dim objInParams As ManagementBaseObject = obj_EncryptableVolume.GetMethodParameters("UnlockWithCertificateFile")
 				objInParams("PathWithFileName") = Me.openFileDialog1.FileName
 				' The entered text is passed as the Pin even when empty.
@@ -278,7 +278,7 @@ Partial Public Class MainForm
 	'パスワードによるロック解除
 	Public Function UnlockPassword(ByVal vol As String, ByVal pass As String) As Boolean
 		Try
-			Dim obj_EncryptableVolume As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & vol & "'", Nothing)
+			Dim obj_EncryptableVolume As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & vol.Replace("\", "\\") & "'", Nothing)
 			Dim objInParams As ManagementBaseObject = obj_EncryptableVolume.GetMethodParameters("UnlockWithPassphrase")
 			objInParams("Passphrase") = pass
 			Dim inParams As ManagementBaseObject
@@ -319,7 +319,7 @@ Partial Public Class MainForm
 	'回復パスワードによるロック解除
 	Public Function UnlockRecovoryPassword(ByVal vol As String, ByVal pass As String) As Boolean
 		Try
-			Dim obj_EncryptableVolume As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & vol & "'", Nothing)
+			Dim obj_EncryptableVolume As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & vol.Replace("\", "\\") & "'", Nothing)
 			Dim objInParams As ManagementBaseObject = obj_EncryptableVolume.GetMethodParameters("UnlockWithNumericalPassword")
 			objInParams("NumericalPassword") = pass
 			Dim inParams As ManagementBaseObject

@@ -13,7 +13,7 @@ Partial Public Class MainForm
 
     Public Function UnlockExmentalKey(ByVal vol As String, ByVal filepath As String) As Boolean
         Try
-            Dim objMEVolume As ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & vol & "'", Nothing)
+            Dim objMEVolume As ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & vol.Replace("\", "\\") & "'", Nothing)
             Dim objMEParams, objMEResult As ManagementBaseObject
             objMEParams = objMEVolume.GetMethodParameters("GetKeyProtectors")
             ' In Win32_EncryptableVolume, protector type 2 limits the list to external-key
@@ -93,7 +93,7 @@ Partial Public Class MainForm
         If listViewEx1.SelectedItems.Count = 1 Then
             If sharedclass.msgboxex("ボリュームをロックしてもよろしいですか?", "ボリュームをロックすると、ボリュームにアクセスできなくなります。ロックを解除するには、ロック解除方法で指定された情報を入力する必要があります。", "", MessageBoxIcon.Exclamation, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
                 Try
-                    Dim objMEVolume As ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & listViewEx1.SelectedItems(0).Text & "'", Nothing)
+                    Dim objMEVolume As ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & listViewEx1.SelectedItems(0).Text.Replace("\", "\\") & "'", Nothing)
                     Dim objMEParams, objMEResult As ManagementBaseObject
                     objMEParams = objMEVolume.GetMethodParameters("Lock")
                     objMEResult = objMEVolume.InvokeMethod("Lock", objMEParams, Nothing)

@@ -13,7 +13,7 @@ Partial Public Class MainForm
 		Try
 			' The selected row's text is used as the Win32_EncryptableVolume DeviceID, so that
 			' text must be the volume's DeviceID.
-			Dim disk As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & listViewEx1.SelectedItems(0).Text & "'", Nothing)
+			Dim disk As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & listViewEx1.SelectedItems(0).Text.Replace("\", "\\") & "'", Nothing)
 			Dim inParams1 As ManagementBaseObject
 			Dim outParams1 As ManagementBaseObject
 			inParams1 = disk.GetMethodParameters("GetIdentificationField")

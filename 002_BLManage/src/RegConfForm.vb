@@ -40,7 +40,9 @@ Public Partial Class RegConfForm
 		Dim vAllowSelfCert as Integer = 0
 		Dim strIter as String
 		' Names are matched case-insensitively. A value that fails conversion with a
-		' FormatException keeps its default, but any other exception escapes the loop.
+		' FormatException or InvalidCastException (text or binary) keeps its default, but any other
+		' exception escapes the loop; the key is closed either way.
+		Try
 		For Each strIter In reg.GetValueNames
 			Try
 				If strIter.ToLower() = "OSAllowUserCert".ToLower()
@@ -65,11 +67,14 @@ Public Partial Class RegConfForm
 					vAllowSelfCert = CInt(reg.GetValue(strIter))
 				End If
 			Catch ex As FormatException
+			Catch ex As InvalidCastException
 			End Try
 		Next
+		Finally
 		' The settings are copied into locals, so the key can be closed before the controls are
 		' set.
 		reg.Close()
+		End Try
 		Select Case vOSAllowUserCert
 			Case 0
 				OSAllowUserCert0.Checked = True

@@ -123,7 +123,11 @@ Public Partial Class TPMKeyForm
 
                             panel5.Visible = True
 
-                            no_extpintype = True
+                            If no_extpintype = True Then
+                                is_enforce_tpm_multi = True
+                            Else
+                                no_extpintype = True
+                            End If
 
                         End If
                     End If
@@ -223,6 +227,7 @@ Public Partial Class TPMKeyForm
                 End Try
 
             Next
+            rk.Close()
             End If
 
             ' This runs after the loop, so UseAdvancedStartup=0 overrides every UseTPM* value

@@ -39,7 +39,8 @@ Namespace Global.System.Management
 
     ''' <summary>
     ''' パスで指定した Win32_EncryptableVolume のインスタンス。プロパティは最初に使ったときに一度だけ読む(その時点の写し)。
-    ''' パスは Win32_EncryptableVolume.DeviceID='&lt;DeviceID&gt;' の形で、引用符の間を DeviceID とする。
+    ''' パスは Win32_EncryptableVolume.DeviceID='&lt;DeviceID&gt;' の形で、引用符の間を DeviceID とする。WMI のパスと同じく
+    ''' \ は続く1文字をそのまま表す(\\ が \)。
     ''' </summary>
     Public Class ManagementObject
         Inherits ManagementBaseObject
@@ -49,7 +50,7 @@ Namespace Global.System.Management
             MyBase.New(Nothing)
             Dim first As Integer = pathString.IndexOf("'"c)
             Dim last As Integer = pathString.LastIndexOf("'"c)
-            deviceID = If(last > first, pathString.Substring(first + 1, last - first - 1), "")
+            deviceID = Text.RegularExpressions.Regex.Replace(If(last > first, pathString.Substring(first + 1, last - first - 1), ""), "\\(.)", "$1")
         End Sub
 
         Friend Sub New(ByVal properties As Dictionary(Of String, Object))
