@@ -10,7 +10,7 @@ Public Class Base31
 		'***注意***
 		'変換結果の最後に空文字列(束)をつけるので最後で半端になる場合もある
 
-		Dim str As String = Me.Tostringx(bytea, 2)
+		Dim str As String = Tostringx(bytea, 2)
 
 		'大抵は割り切れない
 		Dim amari As Integer = str.Length Mod 5
@@ -19,16 +19,14 @@ Public Class Base31
 		' is already a multiple of five gets no padding.
 		str = str.PadRight(str.Length + (5 - amari) Mod 5, "0"c)
 
-		Dim str1 As String
-		Dim int As Integer
-		Dim flag As Boolean = False
+		Dim group As String
+		Dim index As Integer
 		Dim encstr As String = ""
 
 		For i As Integer = 0 To str.Length - 1 Step 5
-			str1 = str.Substring(i, 5)
-			int = Convert.ToInt32(str1, 2)
-			flag = False
-			encstr &= Me.list.Substring(int, 1)
+			group = str.Substring(i, 5)
+			index = Convert.ToInt32(group, 2)
+			encstr &= Me.list.Substring(index, 1)
 		Next
 
 		' A 5-bit group never yields index 32, so these trailing characters only record how
@@ -42,15 +40,15 @@ Public Class Base31
 
 	'bit数が途中までならStringでもいいかな?
 	Public Function Decode(ByVal str As String) As Byte()
-		Dim pointb As Integer = str.Length - str.IndexOf(list.Substring(32, 1))
-		If pointb < 0 Or str.IndexOf(list.Substring(32, 1)) = -1 Then
-			pointb = 0
+		Dim markCount As Integer = str.Length - str.IndexOf(list.Substring(32, 1))
+		If markCount < 0 Or str.IndexOf(list.Substring(32, 1)) = -1 Then
+			markCount = 0
 		End If
 
 		Dim value As Integer
 		Dim decstr As String = ""
 		'デコードする処理
-		For i As Integer = 0 To str.Length - 1 - pointb
+		For i As Integer = 0 To str.Length - 1 - markCount
 			value = Me.list.IndexOf(str.Substring(i, 1))
 			' Any character not in list, lowercase letters included, is rejected.
 			If value = -1 Then Throw New ArgumentException("指定した文字列に無効な文字が含まれています。", "str")
@@ -58,9 +56,9 @@ Public Class Base31
 		Next
 
 		'最後の束の埋め草(5 - 印の数)bitを取り除く(印がなければ埋め草もない)
-		decstr = decstr.Substring(0, decstr.Length - (5 - pointb) Mod 5)
+		decstr = decstr.Substring(0, decstr.Length - (5 - markCount) Mod 5)
 		'bit化
-		Return Me.Fromstringx(decstr, 2)
+		Return Fromstringx(decstr, 2)
 	End Function
 
 	''' <summary>
@@ -72,10 +70,10 @@ Public Class Base31
 		Tostringx = ""
 		' This is the number of digits 255 needs in this base, 8 for base 2 and 2 for base 16.
 		' It is used as the chunk width.
-		Dim bitch As String = CStr(Convert.ToString(Byte.MaxValue, base).Length)
+		Dim width As Integer = Convert.ToString(Byte.MaxValue, base).Length
 		For Each ByteB As Byte In Bytea
 			' Each byte is prepended, so the first array element ends up rightmost.
-			Tostringx = Convert.ToString(ByteB, base).PadLeft(bitch, "0"c) & Tostringx
+			Tostringx = Convert.ToString(ByteB, base).PadLeft(width, "0"c) & Tostringx
 		Next
 		' Leading zeros are stripped but one character is always kept, so the result is not a
 		' fixed width per byte.
@@ -95,19 +93,19 @@ Public Class Base31
 		Dim j As Integer = 0
 		Dim nuls As Integer = 0
 
-		Dim bitch As String = CStr(Convert.ToString(Byte.MaxValue, base).Length)
+		Dim width As Integer = Convert.ToString(Byte.MaxValue, base).Length
 		Dim str As String
 
-		For i As Integer = 0 To st.Length - 1 Step bitch
+		For i As Integer = 0 To st.Length - 1 Step width
 			ReDim Preserve bytes(j)
-			If i + bitch > st.Length Then
-				nuls = i + bitch - st.Length
+			If i + width > st.Length Then
+				nuls = i + width - st.Length
 			End If
 
 			' Chunks are taken from the right end, because Tostringx puts the first array element
 			' rightmost and strips the leading zeros. The last chunk, the leftmost, is shorter
 			' when the length is not a multiple of the width: base 2 with 10 characters gives 2.
-			str = st.Substring(st.Length - i - bitch + nuls, bitch - nuls)
+			str = st.Substring(st.Length - i - width + nuls, width - nuls)
 			bytes(j) = Convert.ToByte(str, base)
 			j += 1
 		Next
