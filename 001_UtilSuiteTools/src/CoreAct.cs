@@ -255,7 +255,7 @@ namespace UtilSuite.Tools
 					// UnauthorizedAccessException counts as "cannot write".
 					Rw.ks(true, "aaa", 10000, false, false);
 					Rw.ks("aaa", 10000, false, false);
-				} catch (System.UnauthorizedAccessException ex) {
+				} catch (System.UnauthorizedAccessException) {
 					return false;
 				}
 				return true;
