@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 
 Class LicIkatu
 	
-	Dim lb As String()
+	Dim reasons As String()
 	Friend llmgr As guilicmgr
 
 	Public Sub New()
@@ -11,7 +11,7 @@ Class LicIkatu
 		Me.MinimumSize = Me.Size
 		' Reasons shown for rejected codes come from label4, one per line; indexes 0 to 4 are
 		' used, so it needs at least five non-empty lines.
-		lb = label4.Text.Split(ControlChars.CrLf.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+		reasons = label4.Text.Split(ControlChars.CrLf.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
 	End Sub
 	
 	Public Sub Button2Click(sender As Object, e As EventArgs)
@@ -22,6 +22,7 @@ Class LicIkatu
 		Dim line As String = ""
 		Dim lineNoKakko As String = ""
 		Dim idxKakko As Integer = 0
+		Dim regResult As Integer
 
 		label3.Visible = True
 		label3.Update()
@@ -56,29 +57,29 @@ Class LicIkatu
 			End If
 			line = lineNoKakko.Trim.Trim("()".ToCharArray).Replace(llmgr.licsystem.LCs.SplitChar, "")
 			If line.Length < llmgr.licsystem.LCs.Ketasu Then
-				errstr &= lineNoKakko & "(" & lb(0) & ")" & vbCrLf
+				errstr &= lineNoKakko & "(" & reasons(0) & ")" & vbCrLf
 			Else
 				line = line.Substring(0, llmgr.licsystem.LCs.Ketasu).ToUpper
 				' Trimming allowed characters leaves text only if some character is not allowed.
 				If line.Trim(llmgr.licsystem.LCs.AllowChars.ToCharArray) <> "" Then
-					errstr &= line & "(" & lb(0) & ")" & vbCrLf
+					errstr &= line & "(" & reasons(0) & ")" & vbCrLf
 				Else
 					' Each position counts the separators already inserted.
 					For i = 0 To llmgr.licsystem.LCs.HaifunB.Length - 1
 						line = line.Insert(llmgr.licsystem.LCs.HaifunB(i), llmgr.licsystem.LCs.SplitChar)
 					Next
-					idxKakko = llmgr.licsystem.RegID(line, False, False)
-					If idxKakko >= 0 Then
-					ElseIf idxKakko = -1 Then
-						errstr &= line & "(" & lb(1) & ")" & vbCrLf
-					ElseIf idxKakko = -2 Then
+					regResult = llmgr.licsystem.RegID(line, False, False)
+					If regResult >= 0 Then
+					ElseIf regResult = -1 Then
+						errstr &= line & "(" & reasons(1) & ")" & vbCrLf
+					ElseIf regResult = -2 Then
 						'すでに登録されている。
-					ElseIf idxKakko = -3 Then
-						errstr &= line & "(" & lb(2) & ")" & vbCrLf
-					ElseIf idxKakko = -4 Then
-						errstr &= line & "(" & lb(3) & ")" & vbCrLf
+					ElseIf regResult = -3 Then
+						errstr &= line & "(" & reasons(2) & ")" & vbCrLf
+					ElseIf regResult = -4 Then
+						errstr &= line & "(" & reasons(3) & ")" & vbCrLf
 					Else
-						errstr &= line & "(" & lb(4) & ")" & vbCrLf
+						errstr &= line & "(" & reasons(4) & ")" & vbCrLf
 					End If
 				End If
 			End If

@@ -10,10 +10,10 @@ Public Class guimgr
         lisys = licsys
     End Sub
     Public Sub showlicmgrdialog()
-        Dim hogehoge As New guilicmgr(lisys)
-        hogehoge.mozi = m_mozi
-        hogehoge.Button2.Visible = m_ikatu
-        hogehoge.ShowDialog()
+        Dim licmgr As New guilicmgr(lisys)
+        licmgr.mozi = m_mozi
+        licmgr.Button2.Visible = m_ikatu
+        licmgr.ShowDialog()
     End Sub
     Public Property Mozi() As Boolean
         Get
@@ -24,11 +24,11 @@ Public Class guimgr
         End Set
     End Property
     Public Sub showlicmgrdialog(ByVal x As String, ByVal z As String)
-        Dim hogehoge As New guilicmgr(lisys)
-        hogehoge.LICX.Text = x
-        hogehoge.LICZ.Text = z
-        hogehoge.mozi = m_mozi
-        hogehoge.ShowDialog()
+        Dim licmgr As New guilicmgr(lisys)
+        licmgr.LICX.Text = x
+        licmgr.LICZ.Text = z
+        licmgr.mozi = m_mozi
+        licmgr.ShowDialog()
     End Sub
     Public Property ikatu() As Boolean
         Get
@@ -46,31 +46,29 @@ Public Class InputForm
         '何もせず
     End Sub
     Public Overloads Shared Function Show(ByVal lm As LicSys, Optional ByVal msg As String = "", Optional ByVal AllowNoInput As Boolean = True, Optional ByVal OverWrite As Boolean = True) As System.Windows.Forms.DialogResult
-        Dim fho As New LicReg
+        Dim regform As New LicReg
         If Not lm.LCs.AllowNewinputTool Then
             Throw New System.NotSupportedException
         End If
-        fho.lm = lm
-        fho.kyo = OverWrite
-        fho.cando = AllowNoInput
+        regform.lm = lm
+        regform.kyo = OverWrite
+        regform.cando = AllowNoInput
         If msg <> "" Then
-            fho.Label1.Text = msg
+            regform.Label1.Text = msg
         End If
-        Dim zz As DialogResult = fho.ShowDialog()
-        Return zz
+        Return regform.ShowDialog()
     End Function
     Public Overloads Shared Function Show(ByVal owner As IWin32Window, ByVal lm As LicSys, Optional ByVal msg As String = "", Optional ByVal AllowNoInput As Boolean = True, Optional ByVal OverWrite As Boolean = True) As System.Windows.Forms.DialogResult
-        Dim fho As New LicReg
+        Dim regform As New LicReg
         If Not lm.LCs.AllowNewinputTool Then
             Throw New System.NotSupportedException
         End If
-        fho.lm = lm
-        fho.kyo = OverWrite
-        fho.cando = AllowNoInput
+        regform.lm = lm
+        regform.kyo = OverWrite
+        regform.cando = AllowNoInput
         If msg <> "" Then
-            fho.Label1.Text = msg
+            regform.Label1.Text = msg
         End If
-        Dim zz As DialogResult = fho.ShowDialog(owner)
-        Return zz
+        Return regform.ShowDialog(owner)
     End Function
 End Class
