@@ -8,9 +8,6 @@ Imports ixnono.mb
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-#Disable Warning IDE0044
-#Enable Warning IDE0044
-
     Public Function UnlockExmentalKey(ByVal vol As String, ByVal filepath As String) As Boolean
         Try
             Dim objMEVolume As ManagementObject = New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & vol.Replace("\", "\\") & "'", Nothing)
@@ -24,7 +21,7 @@ Partial Public Class MainForm
                 Dim fileName As String = ""
                 Dim UnlockSuccess As Boolean = False
                 Dim keys() As String
-                Dim UsernameExist As Boolean = False
+                Dim KeyFileExist As Boolean = False
                 ' An empty array skips the loop and ends in the "no external key" message.
                 keys = CType(objMEResult("VolumeKeyProtectorID"), String())
                 For Each guid In keys
@@ -44,7 +41,7 @@ Partial Public Class MainForm
                         ' This is set once any candidate key file exists. It separates "no key
                         ' file in the folder" from "key file found but rejected" in the messages
                         ' below.
-                        UsernameExist = True
+                        KeyFileExist = True
                         objMEParams = objMEVolume.GetMethodParameters("GetExternalKeyFromFile")
                         objMEParams("PathWithFileName") = filepath & "\" & fileName
                         objMEResult = objMEVolume.InvokeMethod("GetExternalKeyFromFile", objMEParams, Nothing)
@@ -66,7 +63,7 @@ Partial Public Class MainForm
                 If Not UnlockSuccess Then
                     If keys.Length = 0 Then
                         sharedclass.msgboxex("ロックを解除できませんでした", "ロック解除方法に、外部キーは存在しません。ほかの方法でロックを解除する必要があります。", "", MessageBoxIcon.Hand)
-                    ElseIf UsernameExist = False Then
+                    ElseIf KeyFileExist = False Then
                         sharedclass.msgboxex("ロックを解除できませんでした", "指定したパスには、利用できる外部キーが存在しませんでした。", "", MessageBoxIcon.Hand)
                     Else
                         sharedclass.msgboxex("ロックを解除できませんでした", "指定したパスに存在する外部キーでは、ロックを解除できませんでした。", "", MessageBoxIcon.Hand)
@@ -429,12 +426,12 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' The form is hidden and closeed is set, so the completion handler exits the application
+    ''' The form is hidden and isClosed is set, so the completion handler exits the application
     ''' instead of showing dialogs.
     ''' </summary>
     Public Sub MainFormFormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
         Me.Visible = False
-        closeed = True
+        isClosed = True
         Dim s = DateTime.Now
         ' Poll once a second for at most two minutes. Leave early when the worker finishes or
         ' rw.Locked becomes False.
@@ -463,7 +460,7 @@ Partial Public Class MainForm
 
     Public Sub BackgroundWorker1RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         ' This is checked first so no licence dialog appears after the window has closed.
-        If closeed = True Then
+        If isClosed = True Then
             Application.Exit()
             Exit Sub
         End If

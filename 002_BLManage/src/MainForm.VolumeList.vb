@@ -32,7 +32,7 @@ Partial Public Class MainForm
     Dim SndAllowLank() As Integer = {1, 2, 3, 4, 5, 6, 7, 8, 9, 10}
 
     Dim setupdone As Boolean = False
-    Dim closeed As Boolean = False
+    Dim isClosed As Boolean = False
 
     Public Sub New()
 
@@ -152,28 +152,28 @@ Partial Public Class MainForm
 
                         MOut = omo1.InvokeMethod("GetConversionStatus", MIn, Nothing)
 
-                        Dim ProtectionStatus1 As UInteger = CUInt(oj.Item("ProtectionStatus"))
+                        Dim ProtectionStatus As UInteger = CUInt(oj.Item("ProtectionStatus"))
                         ' A ProtectionStatus of 0 appends the suspended marker to the conversion
                         ' state.
-                        If ProtectionStatus1 = 0 Then
+                        If ProtectionStatus = 0 Then
                             kuu = "(中断)"
                         End If
 
                         If CUInt(MOut.Item("ReturnValue")) = 0 Then
-                            Dim ProtectionStatus As UInteger = CUInt(MOut.Item("ConversionStatus"))
-                            If ProtectionStatus = 0 Then
+                            Dim ConversionStatus As UInteger = CUInt(MOut.Item("ConversionStatus"))
+                            If ConversionStatus = 0 Then
                                 li1.SubItems.Add("無効")
-                            ElseIf ProtectionStatus = 1 Then
+                            ElseIf ConversionStatus = 1 Then
                                 li1.SubItems.Add("有効" & kuu)
-                            ElseIf ProtectionStatus = 2 Then
+                            ElseIf ConversionStatus = 2 Then
                                 li1.SubItems.Add("暗号化中" & kuu)
-                            ElseIf ProtectionStatus = 3 Then
+                            ElseIf ConversionStatus = 3 Then
                                 li1.SubItems.Add("解除中" & kuu)
-                            ElseIf ProtectionStatus = 4 Then
+                            ElseIf ConversionStatus = 4 Then
                                 li1.SubItems.Add("一時停止" & kuu)
-                            ElseIf ProtectionStatus = 5 Then
+                            ElseIf ConversionStatus = 5 Then
                                 li1.SubItems.Add("一時停止" & kuu) 'Unknownと思われる
-                            ElseIf ProtectionStatus = UInteger.MaxValue Then
+                            ElseIf ConversionStatus = UInteger.MaxValue Then
                                 li1.SubItems.Add("ロック中")
                             Else
                                 li1.SubItems.Add(CStr(MOut.Item("ConversionStatus")))
@@ -219,25 +219,25 @@ Partial Public Class MainForm
                         li1.Group = Me.listViewEx1.Groups(3)
                     End If
                 Else
-                    Dim ProtectionStatus1 As UInteger = CUInt(oj.Item("ProtectionStatus"))
-                    If ProtectionStatus1 = 0 Then
+                    Dim ProtectionStatus As UInteger = CUInt(oj.Item("ProtectionStatus"))
+                    If ProtectionStatus = 0 Then
                         kuu = "(中断)"
                     End If
 
-                    Dim ProtectionStatus As UInteger = CUInt(oj.Item("ConversionStatus"))
-                    If ProtectionStatus = 0 Then
+                    Dim ConversionStatus As UInteger = CUInt(oj.Item("ConversionStatus"))
+                    If ConversionStatus = 0 Then
                         li1.SubItems.Add("無効")
-                    ElseIf ProtectionStatus = 1 Then
+                    ElseIf ConversionStatus = 1 Then
                         li1.SubItems.Add("有効" & kuu)
-                    ElseIf ProtectionStatus = 2 Then
+                    ElseIf ConversionStatus = 2 Then
                         li1.SubItems.Add("暗号化中" & kuu)
-                    ElseIf ProtectionStatus = 3 Then
+                    ElseIf ConversionStatus = 3 Then
                         li1.SubItems.Add("解除中" & kuu)
-                    ElseIf ProtectionStatus = 4 Then
+                    ElseIf ConversionStatus = 4 Then
                         li1.SubItems.Add("一時停止" & kuu)
-                    ElseIf ProtectionStatus = 5 Then
+                    ElseIf ConversionStatus = 5 Then
                         li1.SubItems.Add("一時停止" & kuu) 'Unknownと思われる
-                    ElseIf ProtectionStatus = UInteger.MaxValue Then
+                    ElseIf ConversionStatus = UInteger.MaxValue Then
                         li1.SubItems.Add("ロック中" & kuu)
                     Else
                         li1.SubItems.Add(CStr(oj.Item("ConversionStatus")) & kuu)
