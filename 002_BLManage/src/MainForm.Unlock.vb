@@ -14,7 +14,7 @@ Partial Public Class MainForm
 		ElseIf errcode = &H80070057UI Then
 			mb.sharedclass.msgboxex("指定が正しくないため処理できませんでした。", "オプションの指定が正しくないため、処理が実行できませんでした。", "", MessageBoxIcon.Error)
 		ElseIf errcode = &H8031005AUI Then
-			mb.sharedclass.msgboxex("このOSではBitLockerのこの機能はサポートされていません。", "BitLockerのこの機能を使用するには、上位のエディションにアップグレードする必要があります。" & Chr(13) & Chr(10) & "Windows VistaまたはWindows 7の場合は、UltimateまたはEnterpriseが、Windows 8の場合は、Pro以上が必要です。", "", MessageBoxIcon.Error)
+			mb.sharedclass.msgboxex("このOSではBitLockerのこの機能はサポートされていません。", "BitLockerのこの機能を使用するには、上位のエディションにアップグレードする必要があります。" & vbCrLf & "Windows VistaまたはWindows 7の場合は、UltimateまたはEnterpriseが、Windows 8の場合は、Pro以上が必要です。", "", MessageBoxIcon.Error)
 		ElseIf errcode = &H80070570UI Then
 			mb.sharedclass.msgboxex("BitLockerで使用するファイルが壊れています。", "このドライブに存在するBitLocker関係のファイルが壊れているため、処理を実行できませんでした。[System Volume Information]フォルダを削除すると問題が解決するかもしれません。", "", MessageBoxIcon.Error)
 		ElseIf errcode = &H80070015UI Then
@@ -42,7 +42,7 @@ Partial Public Class MainForm
 		ElseIf errcode = &H8031004EUI Then
 			mb.sharedclass.msgboxex("再起動が必要です。", "BitLockerの暗号化処理を続行するには、システムチェックを行うために再起動が必要です。再起動中に、システムチェックが実行されます。", "", MessageBoxIcon.Error)
 		ElseIf errcode = &H8031003BUI Then
-			mb.sharedclass.msgboxex("ロック解除方式がシステムチェックに対応していません。", "システムチェックを行うには、""外部キー""、""パスワード""またはTPMが含まれる解除方式が必要です。" & Chr(13) & Chr(10) & "これら(および""回復PW"")以外の解除方式だけが設定されている場合、OSが起動できない状態になる可能性があります。", "", MessageBoxIcon.Error)
+			mb.sharedclass.msgboxex("ロック解除方式がシステムチェックに対応していません。", "システムチェックを行うには、""外部キー""、""パスワード""またはTPMが含まれる解除方式が必要です。" & vbCrLf & "これら(および""回復PW"")以外の解除方式だけが設定されている場合、OSが起動できない状態になる可能性があります。", "", MessageBoxIcon.Error)
 		ElseIf errcode = &H80070013UI Then
 			mb.sharedclass.msgboxex("このデバイスには書き込みできません。", "指定されたボリュームは読み取り専用に設定されています。書き込みを伴う操作を実行できません。", "", MessageBoxIcon.Error)
 		ElseIf errcode = &H8028400FUI Then
@@ -92,45 +92,45 @@ Partial Public Class MainForm
 				' method at all.
 				Dim objInParams As ManagementBaseObject = obj_EncryptableVolume.GetMethodParameters("IsKeyProtectorAvailable")
 				objInParams("KeyProtectorType") = 0
-				Dim inParams As ManagementBaseObject
-				inParams = obj_EncryptableVolume.InvokeMethod("IsKeyProtectorAvailable", objInParams, Nothing)
-				If CUInt(inParams("ReturnValue")) = 0 Then
-					If CBool(inParams("IsKeyProtectorAvailable")) = False Then
+				Dim outParams As ManagementBaseObject
+				outParams = obj_EncryptableVolume.InvokeMethod("IsKeyProtectorAvailable", objInParams, Nothing)
+				If CUInt(outParams("ReturnValue")) = 0 Then
+					If CBool(outParams("IsKeyProtectorAvailable")) = False Then
 						mb.sharedclass.msgboxex("ロック解除方法が設定されていません。", "このボリュームにはロック解除方法が設定されていません。そのため、ロックを解除する必要はありません。", "", MessageBoxIcon.Warning)
 						Exit Sub
 					End If
-				ElseIf CUInt(inParams("ReturnValue")) = &H80070057UI Then
+				ElseIf CUInt(outParams("ReturnValue")) = &H80070057UI Then
 				End If
 				' A usable type-7 protector is tracked separately in canpublick rather than on the
 				' form. This decides between the certificate route and the choice dialog.
 				objInParams("KeyProtectorType") = 7
-				inParams = obj_EncryptableVolume.InvokeMethod("IsKeyProtectorAvailable", objInParams, Nothing)
-				If CUInt(inParams("ReturnValue")) = 0 Then
-					If CBool(inParams("IsKeyProtectorAvailable")) = True Then
+				outParams = obj_EncryptableVolume.InvokeMethod("IsKeyProtectorAvailable", objInParams, Nothing)
+				If CUInt(outParams("ReturnValue")) = 0 Then
+					If CBool(outParams("IsKeyProtectorAvailable")) = True Then
 						canpublick = True
 					End If
 				End If
 				objInParams("KeyProtectorType") = 8
-				inParams = obj_EncryptableVolume.InvokeMethod("IsKeyProtectorAvailable", objInParams, Nothing)
-				If CUInt(inParams("ReturnValue")) = 0 Then
+				outParams = obj_EncryptableVolume.InvokeMethod("IsKeyProtectorAvailable", objInParams, Nothing)
+				If CUInt(outParams("ReturnValue")) = 0 Then
 					' An invalid-parameter result is treated the same as "not available", so that
 					' method is hidden on the unlock form.
-					WUI.DisablePassword = Not CBool(inParams("IsKeyProtectorAvailable"))
-				ElseIf CUInt(inParams("ReturnValue")) = &H80070057UI Then
+					WUI.DisablePassword = Not CBool(outParams("IsKeyProtectorAvailable"))
+				ElseIf CUInt(outParams("ReturnValue")) = &H80070057UI Then
 					WUI.DisablePassword = True
 				End If
 				objInParams("KeyProtectorType") = 2
-				inParams = obj_EncryptableVolume.InvokeMethod("IsKeyProtectorAvailable", objInParams, Nothing)
-				If CUInt(inParams("ReturnValue")) = 0 Then
-					WUI.DisableExmentalKey = Not CBool(inParams("IsKeyProtectorAvailable"))
-				ElseIf CUInt(inParams("ReturnValue")) = &H80070057UI Then
+				outParams = obj_EncryptableVolume.InvokeMethod("IsKeyProtectorAvailable", objInParams, Nothing)
+				If CUInt(outParams("ReturnValue")) = 0 Then
+					WUI.DisableExmentalKey = Not CBool(outParams("IsKeyProtectorAvailable"))
+				ElseIf CUInt(outParams("ReturnValue")) = &H80070057UI Then
 					WUI.DisableExmentalKey = True
 				End If
 				objInParams("KeyProtectorType") = 3
-				inParams = obj_EncryptableVolume.InvokeMethod("IsKeyProtectorAvailable", objInParams, Nothing)
-				If CUInt(inParams("ReturnValue")) = 0 Then
-					WUI.DisableRecovoryPassword = Not CBool(inParams("IsKeyProtectorAvailable"))
-				ElseIf CUInt(inParams("ReturnValue")) = &H80070057UI Then
+				outParams = obj_EncryptableVolume.InvokeMethod("IsKeyProtectorAvailable", objInParams, Nothing)
+				If CUInt(outParams("ReturnValue")) = 0 Then
+					WUI.DisableRecovoryPassword = Not CBool(outParams("IsKeyProtectorAvailable"))
+				ElseIf CUInt(outParams("ReturnValue")) = &H80070057UI Then
 					WUI.DisableRecovoryPassword = True
 				End If
 				
@@ -244,27 +244,27 @@ Partial Public Class MainForm
 				objInParams("PathWithFileName") = Me.openFileDialog1.FileName
 				' The entered text is passed as the Pin even when empty.
 				objInParams("Pin") = pswd
-				Dim inParams As ManagementBaseObject
-				inParams = obj_EncryptableVolume.InvokeMethod("UnlockWithCertificateFile", objInParams, Nothing)
+				Dim outParams As ManagementBaseObject
+				outParams = obj_EncryptableVolume.InvokeMethod("UnlockWithCertificateFile", objInParams, Nothing)
 				' fvenotify.exe is started only after a successful unlock. Every other return
 				' value only shows a message.
-				If CUInt(inParams("ReturnValue")) = 0 Then
+				If CUInt(outParams("ReturnValue")) = 0 Then
 					Process.Start("fvenotify.exe", Me.listViewEx1.SelectedItems(0).Text)
 
-				ElseIf CUInt(inParams("ReturnValue")) = &H80310027UI Then
+				ElseIf CUInt(outParams("ReturnValue")) = &H80310027UI Then
 					mb.sharedclass.msgboxex("ロックを解除できませんでした", "この証明書では、ロックを解除できませんでした。証明書をお確かめの上、やり直してください。", "", MessageBoxIcon.Error)
-				ElseIf CUInt(inParams("ReturnValue")) = &H8009200BUI Then
+				ElseIf CUInt(outParams("ReturnValue")) = &H8009200BUI Then
 					mb.sharedclass.msgboxex("ロックを解除できませんでした", "この証明書の秘密鍵が見つかりませんでした。秘密鍵が存在するかをご確認のうえ、やり直してください。", "", MessageBoxIcon.Error)
-				ElseIf CUInt(inParams("ReturnValue")) = &H80092009UI Then
+				ElseIf CUInt(outParams("ReturnValue")) = &H80092009UI Then
 					mb.sharedclass.msgboxex("ロックを解除できませんでした", "証明書のパスワードが違うか、証明書ファイルに必要な情報がありません。証明書および証明書のパスワードをお確かめの上、やり直してください。", "", MessageBoxIcon.Error)
-				ElseIf CUInt(inParams("ReturnValue")) = &H80090022UI Then
+				ElseIf CUInt(outParams("ReturnValue")) = &H80090022UI Then
 					mb.sharedclass.msgboxex("ロックを解除できませんでした", "この証明書に関連付けられている秘密鍵が、""秘密キーの保護を強力にする""でインポートされているため、使用できません。", "", MessageBoxIcon.Error)
-				ElseIf CUInt(inParams("ReturnValue")) = &H80310033UI Then 'CERT is not found
+				ElseIf CUInt(outParams("ReturnValue")) = &H80310033UI Then 'CERT is not found
 					mb.sharedclass.msgboxex("ロックを解除できませんでした", "ロック解除方法に、公開鍵は存在しません。ほかの方法でロックを解除する必要があります。", "", MessageBoxIcon.Error)
-				ElseIf CUInt(inParams("ReturnValue")) = &H80310008UI Then
+				ElseIf CUInt(outParams("ReturnValue")) = &H80310008UI Then
 					mb.sharedclass.msgboxex("ロックを解除する必要はありません", "このボリュームは暗号化されていません。そのため、ロックを解除する必要はありません。", "", MessageBoxIcon.Error)
 				Else
-					mb.sharedclass.msgboxex("ロックを解除できませんでした", "エラー:" & CUInt(inParams("ReturnValue")).ToString() & "が発生しました。" & vbCrLf & GetErrMsg(CUInt(inParams("ReturnValue"))), "", MessageBoxIcon.Error)
+					mb.sharedclass.msgboxex("ロックを解除できませんでした", "エラー:" & CUInt(outParams("ReturnValue")).ToString() & "が発生しました。" & vbCrLf & GetErrMsg(CUInt(outParams("ReturnValue"))), "", MessageBoxIcon.Error)
 				End If
 
 			Catch ex As ManagementException
@@ -281,30 +281,30 @@ Partial Public Class MainForm
 			Dim obj_EncryptableVolume As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & vol.Replace("\", "\\") & "'", Nothing)
 			Dim objInParams As ManagementBaseObject = obj_EncryptableVolume.GetMethodParameters("UnlockWithPassphrase")
 			objInParams("Passphrase") = pass
-			Dim inParams As ManagementBaseObject
-			inParams = obj_EncryptableVolume.InvokeMethod("UnlockWithPassphrase", objInParams, Nothing)
+			Dim outParams As ManagementBaseObject
+			outParams = obj_EncryptableVolume.InvokeMethod("UnlockWithPassphrase", objInParams, Nothing)
 			' The length and complexity codes are reported separately from a wrong password
 			' (&H80310027), so the user gets a specific hint.
-			If CUInt(inParams("ReturnValue")) = 0 Then
+			If CUInt(outParams("ReturnValue")) = 0 Then
 				Process.Start("fvenotify.exe", Me.listViewEx1.SelectedItems(0).Text)
 				Return True
-			ElseIf CUInt(inParams("ReturnValue")) = &H80310080UI Then
+			ElseIf CUInt(outParams("ReturnValue")) = &H80310080UI Then
 				mb.sharedclass.msgboxex("パスワードの長さの要件を満たしていません。", "指定されたパスワードは、短すぎます。もう少し長いパスワードを指定して、やり直してください。", "", MessageBoxIcon.Error)
 				Return False
-			ElseIf CUInt(inParams("ReturnValue")) = &H80310081UI Then
+			ElseIf CUInt(outParams("ReturnValue")) = &H80310081UI Then
 				mb.sharedclass.msgboxex("パスワードの複雑さの要件を満たしていません。", "指定されたパスワードは、単純すぎます。もう少し複雑なパスワードを指定して、やり直してください。", "", MessageBoxIcon.Error)
 				Return False
-			ElseIf CUInt(inParams("ReturnValue")) = &H80310027UI Then
+			ElseIf CUInt(outParams("ReturnValue")) = &H80310027UI Then
 				mb.sharedclass.msgboxex("ロックを解除できませんでした", "このパスワードでは、ロックを解除できませんでした。パスワードをお確かめの上、やり直してください。", "", MessageBoxIcon.Error)
 				Return False
-			ElseIf CUInt(inParams("ReturnValue")) = &H80310033UI Then
+			ElseIf CUInt(outParams("ReturnValue")) = &H80310033UI Then
 				mb.sharedclass.msgboxex("ロックを解除できませんでした", "ロック解除方法に、パスワードは存在しません。ほかの方法でロックを解除する必要があります。", "", MessageBoxIcon.Error)
 				Return False
-			ElseIf CUInt(inParams("ReturnValue")) = &H80310008UI Then
+			ElseIf CUInt(outParams("ReturnValue")) = &H80310008UI Then
 				mb.sharedclass.msgboxex("ロックを解除する必要はありません", "このボリュームは暗号化されていません。そのため、ロックを解除する必要はありません。", "", MessageBoxIcon.Error)
 				Return False
 			Else
-				mb.sharedclass.msgboxex("ロックを解除できませんでした", "エラー:" & CUInt(inParams("ReturnValue")).ToString() & "が発生しました。" & vbCrLf & GetErrMsg(CUInt(inParams("ReturnValue"))), "", MessageBoxIcon.Error)
+				mb.sharedclass.msgboxex("ロックを解除できませんでした", "エラー:" & CUInt(outParams("ReturnValue")).ToString() & "が発生しました。" & vbCrLf & GetErrMsg(CUInt(outParams("ReturnValue"))), "", MessageBoxIcon.Error)
 				Return False
 			End If
 			
@@ -322,25 +322,25 @@ Partial Public Class MainForm
 			Dim obj_EncryptableVolume As New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", "Win32_EncryptableVolume.DeviceID='" & vol.Replace("\", "\\") & "'", Nothing)
 			Dim objInParams As ManagementBaseObject = obj_EncryptableVolume.GetMethodParameters("UnlockWithNumericalPassword")
 			objInParams("NumericalPassword") = pass
-			Dim inParams As ManagementBaseObject
-			inParams = obj_EncryptableVolume.InvokeMethod("UnlockWithNumericalPassword", objInParams, Nothing)
-			If CUInt(inParams("ReturnValue")) = 0 Then
+			Dim outParams As ManagementBaseObject
+			outParams = obj_EncryptableVolume.InvokeMethod("UnlockWithNumericalPassword", objInParams, Nothing)
+			If CUInt(outParams("ReturnValue")) = 0 Then
 				Process.Start("fvenotify.exe", Me.listViewEx1.SelectedItems(0).Text)
 				Return True
-			ElseIf CUInt(inParams("ReturnValue")) = &H80310035UI Then
+			ElseIf CUInt(outParams("ReturnValue")) = &H80310035UI Then
 				mb.sharedclass.msgboxex("回復パスワードの要件を満たしていません。", "指定された回復パスワードは、フォーマットが異なります。正しい回復パスワードを確認のうえ、やり直してください。なお、回復パスワードは48桁の数字で、6桁ずつ区切ってあります。", "", MessageBoxIcon.Error)
 				Return False
-			ElseIf CUInt(inParams("ReturnValue")) = &H80310027UI Then
+			ElseIf CUInt(outParams("ReturnValue")) = &H80310027UI Then
 				mb.sharedclass.msgboxex("ロックを解除できませんでした", "この回復パスワードでは、ロックを解除できませんでした。パスワードをお確かめの上、やり直してください。", "", MessageBoxIcon.Error)
 				Return False
-			ElseIf CUInt(inParams("ReturnValue")) = &H80310033UI Then
+			ElseIf CUInt(outParams("ReturnValue")) = &H80310033UI Then
 				mb.sharedclass.msgboxex("ロックを解除できませんでした", "ロック解除方法に、回復パスワードは存在しません。ほかの方法でロックを解除する必要があります。", "", MessageBoxIcon.Error)
 				Return False
-			ElseIf CUInt(inParams("ReturnValue")) = &H80310008UI Then
+			ElseIf CUInt(outParams("ReturnValue")) = &H80310008UI Then
 				mb.sharedclass.msgboxex("ロックを解除する必要はありません", "このボリュームは暗号化されていません。そのため、ロックを解除する必要はありません。", "", MessageBoxIcon.Error)
 				Return False
 			Else
-				mb.sharedclass.msgboxex("ロックを解除できませんでした", "エラー:" & CUInt(inParams("ReturnValue")).ToString() & "が発生しました。" & vbCrLf & GetErrMsg(CUInt(inParams("ReturnValue"))), "", MessageBoxIcon.Error)
+				mb.sharedclass.msgboxex("ロックを解除できませんでした", "エラー:" & CUInt(outParams("ReturnValue")).ToString() & "が発生しました。" & vbCrLf & GetErrMsg(CUInt(outParams("ReturnValue"))), "", MessageBoxIcon.Error)
 				Return False
 			End If
 			
