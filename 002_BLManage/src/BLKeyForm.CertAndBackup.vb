@@ -109,15 +109,14 @@ Partial Public Class BLKeyForm
 				' prompts for a file.
 				If CUInt(omp("ReturnValue")) = 0 Then  '成功したら
 
-					Dim sfd As SaveFileDialog = saveFileDialog1
 					' The file name is cleared so the dialog does not offer the previously saved
 					' path.
-					sfd.FileName = ""
+					saveFileDialog1.FileName = ""
 
-					If sfd.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+					If saveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 						' Append is False, so an existing file at the chosen path is overwritten
 						' with the key package bytes.
-						My.Computer.FileSystem.WriteAllBytes(sfd.FileName, DirectCast(omp("KeyPackage"), Byte()), False)
+						My.Computer.FileSystem.WriteAllBytes(saveFileDialog1.FileName, DirectCast(omp("KeyPackage"), Byte()), False)
 						sharedclass.msgboxex("キーパッケージをバックアップしました。", "何らかの理由でこのボリュームのロックが解除できなくなった際に、このキーパッケージのバックアップと、これに関連付けられている回復キーでボリュームのデータを復元することができます。このバックアップは安全な場所で大切に保管してください。", "", MessageBoxIcon.Asterisk)
 					End If
 				ElseIf CUInt(omp("ReturnValue")) = &H80310000UI Then

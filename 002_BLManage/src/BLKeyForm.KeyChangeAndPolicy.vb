@@ -37,7 +37,7 @@ Partial Public Class BLKeyForm
             ' ErrorCode is a signed Int32, so the HRESULT is compared as an Int32 bit pattern.
             ' Only this code (BitLocker busy in another process) is reported; any other COM error
             ' propagates.
-            If c2e.ErrorCode = CType(&H80310059, Int32) Then
+            If c2e.ErrorCode = &H80310059 Then
                 ixnono.mb.sharedclass.msgboxex("ほかのプロセスでBitLockerの処理を実行中です。", _
                                            "バックグラウンドでBitLockerドライブ暗号化ウィザードなどが起動していると、処理を行うことができません。BitLockerドライブ暗号化ウィザードなどを終了してから、再度操作を行ってください。", , MessageBoxIcon.Error)
             Else
@@ -87,7 +87,7 @@ Partial Public Class BLKeyForm
                 ixnono.mb.sharedclass.msgboxex("エラーが発生しました。", "An error occurred while trying to execute the WMI method: " + excep.Message, , MessageBoxIcon.Error)
                 Return False
             Catch c2e As COMException
-                If c2e.ErrorCode = CType(&H80310059, Int32) Then
+                If c2e.ErrorCode = &H80310059 Then
                     ixnono.mb.sharedclass.msgboxex("ほかのプロセスでBitLockerの処理を実行中です。", _
                                                "バックグラウンドでBitLockerドライブ暗号化ウィザードなどが起動していると、処理を行うことができません。BitLockerドライブ暗号化ウィザードなどを終了してから、再度操作を行ってください。", , MessageBoxIcon.Error)
                 Else
@@ -136,7 +136,7 @@ Partial Public Class BLKeyForm
             Return 25
 
         Catch c2e As COMException
-            If c2e.ErrorCode = CType(&H80310059, Int32) Then
+            If c2e.ErrorCode = &H80310059 Then
                 ixnono.mb.sharedclass.msgboxex("ほかのプロセスでBitLockerの処理を実行中です。", _
                                            "バックグラウンドでBitLockerドライブ暗号化ウィザードなどが起動していると、処理を行うことができません。BitLockerドライブ暗号化ウィザードなどを終了してから、再度操作を行ってください。", _
                                            , MessageBoxIcon.Error)

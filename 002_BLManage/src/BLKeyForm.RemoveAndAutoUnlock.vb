@@ -27,7 +27,7 @@ Partial Public Class BLKeyForm
     Dim exkflg As Boolean
 
 ''' <summary>
-''' mf.rwdone is read in every msec call, so mf must be set before the form is shown.
+''' mf.rwdone is read in every SyncMenu call, so mf must be set before the form is shown.
 ''' </summary>
 Friend rw As ixnono.sy.regwid
 Friend mf As MainForm
@@ -125,7 +125,6 @@ Dim crt As Boolean
         ' ReturnValue is read as UInt32, so the HRESULT constants compared against it carry the UI
         ' suffix.
         RemoveProtecter = CUInt(outret("ReturnValue"))
-        Exit Function
     End Function
 
     ''' <summary>
@@ -193,15 +192,15 @@ Dim crt As Boolean
             Environment.OSVersion.Version.Minor <= 1) Then
         Else
             Select Case CUInt(m_qoj("ConversionStatus"))
-                ' 4294967295 is UInt32.MaxValue (0xFFFFFFFF). For this state, all four editing
-                ' buttons are turned off and the method returns early. msec still runs first, so
+                ' For the UInt32.MaxValue (0xFFFFFFFF) state, all four editing
+                ' buttons are turned off and the method returns early. SyncMenu still runs first, so
                 ' the menu matches.
-                Case 4294967295
+                Case UInteger.MaxValue
                     button1.Enabled = False
                     button2.Enabled = False
                     button3.Enabled = False
                     button5.Enabled = False
-                    msec()
+                    SyncMenu()
                     Exit Sub
                 Case Else
                     button1.Enabled = True
@@ -222,7 +221,7 @@ Dim crt As Boolean
 
                 If CType(ListViewEx1.SelectedItems(0).Tag, String).StartsWith("TPM") Then
                     ' AndAlso makes sure rw is read only when mf.rwdone is True. mf itself must
-                    ' never be Nothing here. The same condition is used in msec and must stay in
+                    ' never be Nothing here. The same condition is used in SyncMenu and must stay in
                     ' step with it.
                     If mf.rwdone AndAlso rw.nined AndAlso rw.lank_sp >= 2 Then
                         button2.Enabled = True
@@ -250,16 +249,16 @@ Dim crt As Boolean
             button5.Enabled = False
         End If
 
-        ' msec copies the button states into the menu, so it has to run after every button change
+        ' SyncMenu copies the button states into the menu, so it has to run after every button change
         ' above.
-        msec()
+        SyncMenu()
     End Sub
 
     ''' <summary>
     ''' This syncs the context menu with the buttons. The Enabled values at the end mirror button2,
     ''' button3, button5 and button6, so callers must set the buttons first.
     ''' </summary>
-    Private Sub msec()
+    Private Sub SyncMenu()
         If ListViewEx1.SelectedItems.Count = 0 Then
             changeToolStripMenuItem.Visible = False
             deleteToolStripMenuItem.Visible = False
@@ -286,7 +285,7 @@ Dim crt As Boolean
                 addTPMToolStripMenuItem.Enabled = True
             Else
                 ' For volumes whose type is not "OS", the TPM entry appears only if Shift is held,
-                ' and is enabled only if Ctrl is held, at the moment msec runs.
+                ' and is enabled only if Ctrl is held, at the moment SyncMenu runs.
                 addTPMToolStripMenuItem.Visible = My.Computer.Keyboard.ShiftKeyDown
                 addTPMToolStripMenuItem.Enabled = My.Computer.Keyboard.CtrlKeyDown
 

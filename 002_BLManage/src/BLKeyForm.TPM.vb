@@ -54,13 +54,13 @@ Partial Public Class BLKeyForm
                     New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", _
                                          "Win32_EncryptableVolume.DeviceID='" & m_volID.Replace("\", "\\") & "'", Nothing)
 
-                Dim methodGetkeyprotectortypeParam As ManagementBaseObject = _
+                Dim inParams As ManagementBaseObject = _
                     _wmiObject.GetMethodParameters("GetKeyProtectorType")
 
-                methodGetkeyprotectortypeParam("VolumeKeyProtectorID") = protectorID
+                inParams("VolumeKeyProtectorID") = protectorID
 
                 Dim outParams As ManagementBaseObject = _
-                    _wmiObject.InvokeMethod("GetKeyProtectorType", methodGetkeyprotectortypeParam, Nothing)
+                    _wmiObject.InvokeMethod("GetKeyProtectorType", inParams, Nothing)
 
                 ' Only &H80070490 is handled when the type read fails. Any other nonzero code
                 ' leaves pType at 0, and the form opens as it does for an add.
@@ -70,12 +70,12 @@ Partial Public Class BLKeyForm
                     ' comparison with PROTECTOR_TYPE.
                     pType = CInt(outParams("KeyProtectorType"))
 
-                    methodGetkeyprotectortypeParam = _wmiObject.GetMethodParameters("GetKeyProtectorFriendlyName")
+                    inParams = _wmiObject.GetMethodParameters("GetKeyProtectorFriendlyName")
 
-                    methodGetkeyprotectortypeParam("VolumeKeyProtectorID") = protectorID
+                    inParams("VolumeKeyProtectorID") = protectorID
 
                     outParams = _
-                        _wmiObject.InvokeMethod("GetKeyProtectorFriendlyName", methodGetkeyprotectortypeParam, Nothing)
+                        _wmiObject.InvokeMethod("GetKeyProtectorFriendlyName", inParams, Nothing)
                     'GetKeyProtectorFriendlyNameによるフレンドリ名の取得
                     Select Case CType(outParams("ReturnValue"), UInt32)
                         ' Any nonzero return leaves fName empty, and the form then shows an
@@ -89,31 +89,31 @@ Partial Public Class BLKeyForm
 
                     Select Case pType
                         Case Win32.PROTECTOR_TYPE.PROTECT_TPM
-                            methodGetkeyprotectortypeParam = _wmiObject.GetMethodParameters("GetKeyProtectorPlatformValidationProfile")
+                            inParams = _wmiObject.GetMethodParameters("GetKeyProtectorPlatformValidationProfile")
 
-                            methodGetkeyprotectortypeParam("VolumeKeyProtectorID") = protectorID
+                            inParams("VolumeKeyProtectorID") = protectorID
 
-                            outParams = _wmiObject.InvokeMethod("GetKeyProtectorPlatformValidationProfile", methodGetkeyprotectortypeParam, Nothing)
+                            outParams = _wmiObject.InvokeMethod("GetKeyProtectorPlatformValidationProfile", inParams, Nothing)
 
                             If CType(outParams("ReturnValue"), UInt32) = 0 Then
                                 PCR7 = CType(outParams("PlatformValidationProfile"), Byte())
                             End If
                         Case Win32.PROTECTOR_TYPE.PROTECT_TPM_PIN
-                            methodGetkeyprotectortypeParam = _wmiObject.GetMethodParameters("GetKeyProtectorPlatformValidationProfile")
+                            inParams = _wmiObject.GetMethodParameters("GetKeyProtectorPlatformValidationProfile")
 
-                            methodGetkeyprotectortypeParam("VolumeKeyProtectorID") = protectorID
+                            inParams("VolumeKeyProtectorID") = protectorID
 
-                            outParams = _wmiObject.InvokeMethod("GetKeyProtectorPlatformValidationProfile", methodGetkeyprotectortypeParam, Nothing)
+                            outParams = _wmiObject.InvokeMethod("GetKeyProtectorPlatformValidationProfile", inParams, Nothing)
 
                             If CType(outParams("ReturnValue"), UInt32) = 0 Then
                                 PCR7 = CType(outParams("PlatformValidationProfile"), Byte())
                             End If
                         Case Win32.PROTECTOR_TYPE.PROTECT_EXTERNAL
-                            methodGetkeyprotectortypeParam = _wmiObject.GetMethodParameters("GetKeyProtectorExternalKey")
+                            inParams = _wmiObject.GetMethodParameters("GetKeyProtectorExternalKey")
 
-                            methodGetkeyprotectortypeParam("VolumeKeyProtectorID") = protectorID
+                            inParams("VolumeKeyProtectorID") = protectorID
 
-                            outParams = _wmiObject.InvokeMethod("GetKeyProtectorExternalKey", methodGetkeyprotectortypeParam, Nothing)
+                            outParams = _wmiObject.InvokeMethod("GetKeyProtectorExternalKey", inParams, Nothing)
 
                             ' Any nonzero return leaves external as Nothing, and the profile
                             ' is still read below.
@@ -124,21 +124,21 @@ Partial Public Class BLKeyForm
                                 Case Else
                             End Select
 
-                            methodGetkeyprotectortypeParam = _wmiObject.GetMethodParameters("GetKeyProtectorPlatformValidationProfile")
+                            inParams = _wmiObject.GetMethodParameters("GetKeyProtectorPlatformValidationProfile")
 
-                            methodGetkeyprotectortypeParam("VolumeKeyProtectorID") = protectorID
+                            inParams("VolumeKeyProtectorID") = protectorID
 
-                            outParams = _wmiObject.InvokeMethod("GetKeyProtectorPlatformValidationProfile", methodGetkeyprotectortypeParam, Nothing)
+                            outParams = _wmiObject.InvokeMethod("GetKeyProtectorPlatformValidationProfile", inParams, Nothing)
 
                             If CType(outParams("ReturnValue"), UInt32) = 0 Then
                                 PCR7 = CType(outParams("PlatformValidationProfile"), Byte())
                             End If
                         Case Win32.PROTECTOR_TYPE.PROTECT_TPM_EXTERNAL
-                            methodGetkeyprotectortypeParam = _wmiObject.GetMethodParameters("GetKeyProtectorExternalKey")
+                            inParams = _wmiObject.GetMethodParameters("GetKeyProtectorExternalKey")
 
-                            methodGetkeyprotectortypeParam("VolumeKeyProtectorID") = protectorID
+                            inParams("VolumeKeyProtectorID") = protectorID
 
-                            outParams = _wmiObject.InvokeMethod("GetKeyProtectorExternalKey", methodGetkeyprotectortypeParam, Nothing)
+                            outParams = _wmiObject.InvokeMethod("GetKeyProtectorExternalKey", inParams, Nothing)
 
                             Select Case CType(outParams("ReturnValue"), UInt32)
                                 Case 0 'Success
@@ -147,11 +147,11 @@ Partial Public Class BLKeyForm
                                 Case Else
                             End Select
 
-                            methodGetkeyprotectortypeParam = _wmiObject.GetMethodParameters("GetKeyProtectorPlatformValidationProfile")
+                            inParams = _wmiObject.GetMethodParameters("GetKeyProtectorPlatformValidationProfile")
 
-                            methodGetkeyprotectortypeParam("VolumeKeyProtectorID") = protectorID
+                            inParams("VolumeKeyProtectorID") = protectorID
 
-                            outParams = _wmiObject.InvokeMethod("GetKeyProtectorPlatformValidationProfile", methodGetkeyprotectortypeParam, Nothing)
+                            outParams = _wmiObject.InvokeMethod("GetKeyProtectorPlatformValidationProfile", inParams, Nothing)
 
                             If CType(outParams("ReturnValue"), UInt32) = 0 Then
                                 PCR7 = CType(outParams("PlatformValidationProfile"), Byte())
@@ -195,13 +195,13 @@ Partial Public Class BLKeyForm
                     New ManagementObject("root\CIMV2\Security\MicrosoftVolumeEncryption", _
                                          "Win32_EncryptableVolume.DeviceID='" & m_volID.Replace("\", "\\") & "'", Nothing)
 
-                Dim methodGetkeyprotectortypeParam As ManagementBaseObject = _
+                Dim inParams As ManagementBaseObject = _
                     _wmiObject.GetMethodParameters("GetKeyProtectorPlatformValidationProfile")
 
-                methodGetkeyprotectortypeParam("VolumeKeyProtectorID") = TPMProtector
+                inParams("VolumeKeyProtectorID") = TPMProtector
 
                 Dim outParams As ManagementBaseObject = _
-                    _wmiObject.InvokeMethod("GetKeyProtectorPlatformValidationProfile", methodGetkeyprotectortypeParam, Nothing)
+                    _wmiObject.InvokeMethod("GetKeyProtectorPlatformValidationProfile", inParams, Nothing)
 
                 If CType(outParams("ReturnValue"), UInt32) = 0 Then
                     PCR7 = CType(outParams("PlatformValidationProfile"), Byte())
@@ -339,7 +339,7 @@ Partial Public Class BLKeyForm
             Case Win32.PROTECTOR_TYPE.PROTECT_TPM_EXTERNAL '「パスワード・起動キー追加・変更」
                 '「TPM and PIN(Recovery)」発生時
                 If frm.UsePin And frm.UseKey And frm.NoCreateKey = True Then
-                    Dim mous As Boolean = False
+                    Dim keySaved As Boolean = False
                     Dim pinc As Boolean = False
                     ' An empty InputedPIN means keep the current PIN. In that case ChangePin
                     ' is not called and pinc stays False.
@@ -351,23 +351,23 @@ Partial Public Class BLKeyForm
                             showChangePinError(ra)
                         End If
                     End If
-                    ' An empty KeySavePath means the key file is not written, and mous stays
+                    ' An empty KeySavePath means the key file is not written, and keySaved stays
                     ' False.
                     If frm.KeySavePath <> "" Then
                         Dim ra As UInt32 = SaveExKey(frm.KeySavePath, protectorID)
                         If ra = &H19 Then
                         ElseIf ra = 0 Then
-                            mous = True
+                            keySaved = True
                         Else
                             showSaveKeyError(ra)
                         End If
                     End If
                     ' When neither step succeeded, no summary is shown. Any failure has
                     ' already been reported by showChangePinError or showSaveKeyError.
-                    If mous = True And pinc = True Then
+                    If keySaved = True And pinc = True Then
                         msgboxex("起動キーを保存し、PINを変更しました。", _
                                  "PINとこの起動キーを安全な場所に保管してください。", "", MessageBoxIcon.Information)
-                    ElseIf mous = True Then
+                    ElseIf keySaved = True Then
                         msgboxex("起動キーを保存しました。", _
                                  "この起動キーを安全な場所に保管してください。", "", MessageBoxIcon.Information)
                     ElseIf pinc = True Then
@@ -375,7 +375,7 @@ Partial Public Class BLKeyForm
                     End If
                     Exit Sub
                 ElseIf frm.UsePin And frm.UseKey Then 'TPM and PIN(Recovery) and File(External Key)発生時（PINの変更・起動キーの追加・変更）
-                    Dim mous As Boolean = False
+                    Dim keySaved As Boolean = False
                     Dim pinc As Boolean = False
                     Dim keyc As Boolean = False
                     ' newid starts as protectorID, so SaveExKey still gets a valid ID if
@@ -403,7 +403,7 @@ Partial Public Class BLKeyForm
                             Else
                                 If ra = 0 Then
                                     listViewEx1.SelectedIndices.Clear()
-                                    mous = True
+                                    keySaved = True
                                 Else
                                     showSaveKeyError(ra)
                                 End If
@@ -420,10 +420,10 @@ Partial Public Class BLKeyForm
                     ' was cancelled, only the PIN result is reported, and the message says the
                     ' key was left as it was.
                     If keyc Then
-                        If mous = True And pinc = True Then
+                        If keySaved = True And pinc = True Then
                             msgboxex("起動キーを変更・保存し、PINを変更しました。", _
                                      "PINとこの起動キーを安全な場所に保管してください。", "", MessageBoxIcon.Information)
-                        ElseIf mous = True Then
+                        ElseIf keySaved = True Then
                             msgboxex("起動キーを変更・保存しました。", _
                                      "この起動キーを安全な場所に保管してください。", "", MessageBoxIcon.Information)
                         ElseIf pinc = True Then
