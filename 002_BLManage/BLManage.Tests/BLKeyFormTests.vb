@@ -1,6 +1,6 @@
 ''' <summary>
-''' ロック解除方法の管理(BLKeyForm)を、MainForm と同じく一覧で選んだボリュームの[ロック解除方法]から開いて使う
-''' (issue: the unlock-method manager)。C: は OS、D: は固定データ、E: はリムーバブルで、どれも暗号化済み。
+''' ロック解除方法の管理(BLKeyForm)を、MainForm と同じく一覧で選んだボリュームの[ロック解除方法]から開いて使う。
+''' C: は OS、D: は固定データ、E: はリムーバブルで、どれも暗号化済み。
 ''' </summary>
 Public Class BLKeyFormTests
     Inherits ProgramTest

@@ -1,5 +1,5 @@
 ''' <summary>
-''' 起動、ボリュームの一覧、ライセンスの画面(issue: BLManage builds and starts)。
+''' 起動、ボリュームの一覧、ライセンスの画面。
 ''' </summary>
 Public Class StartTests
     Inherits ProgramTest

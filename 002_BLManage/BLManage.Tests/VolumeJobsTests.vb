@@ -1,6 +1,5 @@
 ''' <summary>
-''' 主画面のボリュームの操作: 暗号化、復号化、ロック解除、再ロック、保護の中断と再開、組織ID
-''' (issue: encrypt, decrypt, unlock, relock, protection and organisation ID)。
+''' 主画面のボリュームの操作: 暗号化、復号化、ロック解除、再ロック、保護の中断と再開、組織ID。
 ''' </summary>
 Public Class VolumeJobsTests
     Inherits ProgramTest
