@@ -85,8 +85,8 @@ Partial Public Class BLKeyForm
                         Case 8 : li.Tag = "PW"
                         Case 2 : li.Tag = "EXK" : exkflg = True
                         Case 3 : li.Tag = "Recv"
-                        Case 1 : li.Tag = "TPM"
-                        Case 4, 5, 6 : li.Tag = "TPMA"
+                        Case Win32.PROTECTOR_TYPE.PROTECT_TPM : li.Tag = "TPM"
+                        Case Win32.PROTECTOR_TYPE.PROTECT_TPM_PIN, Win32.PROTECTOR_TYPE.PROTECT_EXTERNAL, Win32.PROTECTOR_TYPE.PROTECT_TPM_EXTERNAL : li.Tag = "TPMA"
                         Case Else : li.Tag = "NG"
                     End Select
                     If li.Tag.ToString.StartsWith("TPM") AndAlso TPMProtector = "" Then TPMProtector = id

@@ -136,7 +136,7 @@ Partial Public Class MainForm
             ' enabled.
             If System.Environment.OSVersion.Version.Major < 6 Or (System.Environment.OSVersion.Version.Major = 6 And System.Environment.OSVersion.Version.Minor <= 1) Then
                 button5.Enabled = True
-            ElseIf CUInt(CType(listViewEx1.SelectedItems(0).Tag, ManagementObject).Item("ConversionStatus")) = &HFFFFFFFFUI Then
+            ElseIf CUInt(CType(listViewEx1.SelectedItems(0).Tag, ManagementObject).Item("ConversionStatus")) = UInteger.MaxValue Then
                 button5.Enabled = True
             Else
                 button5.Enabled = False
@@ -146,7 +146,7 @@ Partial Public Class MainForm
                 button6.Enabled = False
             ElseIf System.Environment.OSVersion.Version.Major < 6 Or (System.Environment.OSVersion.Version.Major = 6 And System.Environment.OSVersion.Version.Minor <= 1) Then
                 button6.Enabled = True
-            ElseIf CUInt(CType(listViewEx1.SelectedItems(0).Tag, ManagementObject).Item("ConversionStatus")) = &HFFFFFFFFUI Then
+            ElseIf CUInt(CType(listViewEx1.SelectedItems(0).Tag, ManagementObject).Item("ConversionStatus")) = UInteger.MaxValue Then
                 button6.Enabled = False
             Else
                 button6.Enabled = True
@@ -162,7 +162,7 @@ Partial Public Class MainForm
             changeIDToolStripMenuItem.Enabled = button2.Enabled
             ' The empty branch leaves the states set above unchanged on OS versions up to 6.1.
             If System.Environment.OSVersion.Version.Major < 6 Or (System.Environment.OSVersion.Version.Major = 6 And System.Environment.OSVersion.Version.Minor <= 1) Then
-            ElseIf CUInt(CType(listViewEx1.SelectedItems(0).Tag, ManagementObject).Item("ConversionStatus")) = &HFFFFFFFFUI Then
+            ElseIf CUInt(CType(listViewEx1.SelectedItems(0).Tag, ManagementObject).Item("ConversionStatus")) = UInteger.MaxValue Then
                 button3.Enabled = False
                 button4.Enabled = False
 
